@@ -1,0 +1,4 @@
+Public Structure MassivVersia
+    Dim SaveAsVersia As Integer
+    Dim SaveAsDWGorDXF As String
+End Structure

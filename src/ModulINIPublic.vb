@@ -1,0 +1,107 @@
+Imports System.IO
+Imports System.Text
+Imports kdmupdate
+Module ModulINIPublic
+    Public PutPapkaSaveOpenINI
+
+    Public PutPapkaProfil As String
+#Region "Параметры API запись и чтение строковые параметры из ini (Unicode) файла"
+
+#Region "Переменные и константы"
+    Private Declare Unicode Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringW" (ByVal lpApplicationName As String,
+                                                                                                         ByVal lpKeyName As String,
+                                                                                                         ByVal lpString As String,
+                                                                                                         ByVal lpFileName As String) As Integer
+
+
+    Private Declare Unicode Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringW" (ByVal lpApplicationName As String,
+                                                                                                        ByVal lpKeyName As String,
+                                                                                                        ByVal lpDefault As String,
+                                                                                                        ByVal lpReturnedString As String,
+                                                                                                        ByVal nSize As Integer,
+                                                                                                        ByVal lpFileName As String) As Integer
+
+#End Region
+
+#End Region
+
+    ''' <summary>
+    ''' Values are stored on one line each, so every CRLF becomes the marker "ETOINTER" and
+    ''' UniGetINI turns it back. A stored value that already contains "ETOINTER" is read back with a
+    ''' line break in its place.
+    ''' </summary>
+    Public Sub UniWriteINI(iniFileName As String, Section As String, ParamName As String, ParamVal As String)
+        On Error Resume Next
+        ParamVal = Replace(ParamVal, vbCrLf, "ETOINTER")
+        Dim Result As Integer = WritePrivateProfileString(Section, ParamName, ParamVal, iniFileName)
+    End Sub
+
+    Public Function UniGetINI(IniFileName As String, Section As String, ParamName As String, ParamDefault As String) As String
+        On Error Resume Next
+        Dim Buffer_all As String
+        ' The buffer holds 4096 characters, and longer values come back cut short. The API returns
+        ' the count copied without the terminator, so Left drops the space padding: for a stored
+        ' "abc" it returns 3 and the result is "abc".
+        Buffer_all = Space(4096)
+        Dim Len_Buffer_all As Long
+        ' A missing section or key yields ParamDefault, not an empty string.
+        Len_Buffer_all = GetPrivateProfileString(Section, ParamName, ParamDefault, Buffer_all, Len(Buffer_all), IniFileName)
+        UniGetINI = Left(Buffer_all, Len_Buffer_all)
+        UniGetINI = Replace(UniGetINI, "ETOINTER", vbCrLf)
+    End Function
+
+    Sub SubDeleteSectionINI(NameFileINI As String, NameSection As String)
+        '*****************************************************************************************************************
+        'Пропадают все ключи и их значения
+        'NameFileINI - Полный путь к файлу (например: C:\project\test.ini)
+        'NameSection - Название раздела код в скобках (например: [MAIN])
+        '*****************************************************************************************************************
+        On Error Resume Next
+        Dim Result As Integer
+        Dim sKey As String
+        Dim sValue As String
+        ' A Nothing key makes WritePrivateProfileString remove the whole section with all its
+        ' keys.
+        sKey = Nothing
+        sValue = ""
+        Result = WritePrivateProfileString(NameSection, sKey, sValue, NameFileINI)
+    End Sub
+
+    Private Sub SubDeleteKeyINI(ByRef sINIFile As String, ByRef sSection As String, ByRef sKey As String)
+        On Error Resume Next
+        Dim Result As Integer
+        Dim sValue As String
+        ' A Nothing value removes only this key.
+        sValue = Nothing
+        Result = WritePrivateProfileString(sSection, sKey, sValue, sINIFile)
+    End Sub
+
+    ''' <summary>
+    ''' The file is written only when absent, as UTF-16 with a byte-order mark so the W profile
+    ''' functions keep it Unicode. An existing file keeps its content and encoding. The function
+    ''' returns True even if the write failed.
+    ''' </summary>
+    Public Function SubSozdatFileUnicodeINI(PolniPutFile As String) As Boolean
+        '*****************************************************************************************************************
+        ' если нет то создаем ini файл в кодировке Unicode
+        'PolniPutFile - Полный путь к файлу (например: C:\project\test.ini)
+        On Error Resume Next
+        If IO.File.Exists(PolniPutFile) = False Then
+            IO.File.WriteAllText(PolniPutFile, "", System.Text.Encoding.Unicode)
+        End If
+        SubSozdatFileUnicodeINI = True
+    End Function
+
+    Public Function PutiFailovSohranenia() As Boolean
+        On Error Resume Next
+        PutPapkaSaveOpenINI = Environ("APPDATA") + "\" + NamePapkaINISaveOpen
+        If Directory.Exists(PutPapkaSaveOpenINI) = False Then
+            Directory.CreateDirectory(PutPapkaSaveOpenINI)
+        End If
+        ' A failed folder creation is only reported here, and the function still returns True.
+        If Err.Number <> 0 Then
+            MsgBox("Error INI file 159753")
+        End If
+        PutiFailovSohranenia = True
+    End Function
+End Module

@@ -1,0 +1,125 @@
+Imports System.Reflection
+Imports System.Runtime.InteropServices
+Imports System.IO
+
+Module ModulViborFaili
+
+    Public Sub SubTablDobavitFaili()
+        On Error Resume Next
+        ' Any statement that fails in this module is skipped and execution carries on, so errors
+        ' never reach the caller.
+        SubOtkritOknoDialogViborFail(FOknoAutoRep.Tablica, "Drawing Files |*.dwg; *.dxf")
+        ' New rows are added with an empty first cell, so numbering is rebuilt after every batch.
+        SubPereNumerovatStolbec(FOknoAutoRep.Tablica, StolbecNomer)
+    End Sub
+
+    Public Sub SubPoluchitVseFailiVPapke()
+        On Error Resume Next
+        Dim VlozeniiPapki = FOknoAutoRep.Check_VlozeniiPapki.Checked
+        SubVpisatVseFailiVPapke(FOknoAutoRep.Tablica, "*.dwg|*.dxf", VlozeniiPapki)
+        SubPereNumerovatStolbec(FOknoAutoRep.Tablica, StolbecNomer)
+    End Sub
+
+    ''' <summary>
+    ''' XYZ uses the OpenFileDialog format "description|pattern; pattern", not the plain pattern
+    ''' list used for folder searches.
+    ''' </summary>
+    Public Sub SubOtkritOknoDialogViborFail(Grid As DataGridView, XYZ As String)
+        On Error Resume Next
+        Dim [of] = New OpenFileDialog
+        With [of]
+            .Filter = XYZ
+            .Multiselect = True
+        End With
+
+        If ([of].ShowDialog() = DialogResult.OK) Then
+            If [of].FileNames.Length = 1 Then
+                ' Cell order must match the grid's columns: number, name, full path, False flag,
+                ' name without extension.
+                Grid.Rows.Add("", Path.GetFileName([of].FileNames(0)), [of].FileNames(0), False, Path.GetFileNameWithoutExtension([of].FileNames(0)))
+            Else
+                For i1 As Integer = 0 To [of].FileNames.Length - 1
+                    Grid.Rows.Add("", Path.GetFileName([of].FileNames(i1)), [of].FileNames(i1), False, Path.GetFileNameWithoutExtension([of].FileNames(i1)))
+                Next
+            End If
+        End If
+    End Sub
+
+    Public Sub SubVpisatVseFailiVPapke(ByVal Grid As DataGridView, ByVal Filter As String, ByVal VlozeniiPapki As Boolean)
+        On Error Resume Next
+        Dim FLS As String
+        Dim files() As String
+        Dim PutKNastroikam As String
+        PutKNastroikam = ""
+
+        ' The dialog starts with an empty initial path, so no folder is preselected.
+        Dim FFF = ClassFolderSelectDialog.Show(FOknoAutoRep.Handle, PutKNastroikam, "Select a folder")
+        FLS = FFF.FileName
+        ' Cancelling the dialog gives an empty name and adds nothing.
+        If FLS = "" Then Return
+        If UnicodeNaitiPapku(FLS) = False Then Return
+
+        ' Each pattern is searched separately, so all .dwg files are listed before any .dxf file.
+        Dim filters As String() = Filter.Split("|"c)
+        For Each fi In filters
+
+            If VlozeniiPapki Then
+                files = Directory.GetFiles(FLS, fi, SearchOption.AllDirectories)
+            Else
+                files = Directory.GetFiles(FLS, fi, SearchOption.TopDirectoryOnly)
+            End If
+
+            For j1 = 0 To files.Length - 1
+                ' Rows are appended without checking whether the path is already in the grid.
+                Grid.Rows.Add("", Path.GetFileName(files(j1)), files(j1), False, Path.GetFileNameWithoutExtension(files(j1)))
+            Next
+        Next
+    End Sub
+
+
+    Public Sub SubTablDobavitFileDrop(File_names As String())
+        On Error Resume Next
+
+        For Each FilePath In File_names
+            If File.Exists(FilePath) Then   ' Собираем файлы
+                ' Dropped files with any other extension are ignored.
+                If (Path.GetExtension(FilePath).ToString = ".dwg") Or (Path.GetExtension(FilePath).ToString = ".dxf") Then
+                    FOknoAutoRep.Tablica.Rows.Add("", Path.GetFileName(FilePath), FilePath, False, Path.GetFileNameWithoutExtension(FilePath))
+                End If
+            Else
+
+                ' A dropped folder is searched like the folder dialog and follows the same
+                ' subfolder checkbox.
+                If Directory.Exists(FilePath) Then   ' Собираем всю папку
+                    Dim files() As String
+                    Dim VlozeniiPapki = FOknoAutoRep.Check_VlozeniiPapki.Checked
+                    Dim filters As String = "*.dwg|*.dxf"
+                    Dim Papka As String = FilePath
+
+
+                    Dim filters_massiv As String() = filters.Split("|"c)
+                    For Each fi In filters_massiv
+
+                        If VlozeniiPapki Then
+                            files = Directory.GetFiles(Papka, fi, SearchOption.AllDirectories)
+                        Else
+                            files = Directory.GetFiles(Papka, fi, SearchOption.TopDirectoryOnly)
+                        End If
+
+                        For j1 = 0 To files.Length - 1
+                            FOknoAutoRep.Tablica.Rows.Add("", Path.GetFileName(files(j1)), files(j1), False, Path.GetFileNameWithoutExtension(files(j1)))
+                        Next
+
+                    Next
+
+                End If
+
+            End If
+        Next
+
+        ' Numbering is rebuilt once, after all dropped items.
+        SubPereNumerovatStolbec(FOknoAutoRep.Tablica, StolbecNomer)
+    End Sub
+
+
+End Module
