@@ -72,6 +72,17 @@ Module FOknoAutoRepModul
       GR.DrawString(Text, DRAWFONT, Brushes.Blue, New PointF(.FileProgress.Width / 2 - GR.MeasureString(Text, SystemFonts.DefaultFont).Width / 2, .FileProgress.Height / 2 - GR.MeasureString(Text, SystemFonts.DefaultFont).Height / 2))
     End With
   End Sub
+  Public Sub AddProgressText(ByVal Progress As ProgressBar, ByVal Text As String)
+    On Error Resume Next
+    ' Refresh first repaints the bar so the previous text is wiped. The drawn text lasts only
+    ' until the next repaint.
+    Progress.Refresh()
+    Dim Font As New Font(SystemFonts.DefaultFont.Name, 8, FontStyle.Bold)
+    Dim Graphics As Graphics = Progress.CreateGraphics
+
+    Graphics.DrawString(Text, Font, Brushes.Blue, New PointF(Progress.Width / 2 - Graphics.MeasureString(Text, SystemFonts.DefaultFont).Width / 2, Progress.Height / 2 - Graphics.MeasureString(Text, SystemFonts.DefaultFont).Height / 2))
+
+  End Sub
 #Region "Выделение всех строчек или невыделение всех строчек"
   Public Sub SubOtmetitGalochki(Otmetit As Boolean)
     On Error Resume Next

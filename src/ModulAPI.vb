@@ -495,17 +495,6 @@ Module ModulAPI
         Application.DoEvents()
     End Sub
 
-    Public Sub AddProgressText(ByVal Progress As ProgressBar, ByVal Text As String)
-        On Error Resume Next
-        ' Refresh first repaints the bar so the previous text is wiped. The drawn text lasts only
-        ' until the next repaint.
-        Progress.Refresh()
-        Dim Font As New Font(SystemFonts.DefaultFont.Name, 8, FontStyle.Bold)
-        Dim Graphics As Graphics = Progress.CreateGraphics
-
-        Graphics.DrawString(Text, Font, Brushes.Blue, New PointF(Progress.Width / 2 - Graphics.MeasureString(Text, SystemFonts.DefaultFont).Width / 2, Progress.Height / 2 - Graphics.MeasureString(Text, SystemFonts.DefaultFont).Height / 2))
-
-    End Sub
 
     ''' <summary>
     ''' This takes the key as a String but uses the same rule: digits, backspace and "/" pass.

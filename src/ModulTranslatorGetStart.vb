@@ -12,6 +12,46 @@ Module ModulTranslatorGetStart
     ''' </summary>
     Dim ItemObject As Integer = 0
 
+    Public ListTranslatorTablica() As ParamTranslatorTablica
+    Public TrCountDText, TrCountMText, TrCountDimText, TrCountMLeader, TrCountTableText, TrCountAttributText As Integer
+    Structure ParamTranslatorTablica
+        Dim Count As Integer
+        Dim PoiskObject, PoiskHandle, PoiskBlock, PoiskTag, PoiskTEXT As String
+    End Structure
+
+    ''' <summary>
+    ''' Button handler: collects the active drawing's texts into the grid. Mode 5 takes all, mode 1
+    ''' the texts inside a window of two picked points.
+    ''' </summary>
+    Public Sub SubGetTextTranslator(ByVal Mode As Integer)
+        On Error Resume Next
+        PrervatObrabotka = False
+        StartCAD(False)
+        If AppCADPodklusen = False Then Exit Sub
+        ThisDrawing = AppCAD.ActiveDocument
+        SubGetViborTranslator(Mode)
+        SubItogTranslator()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the counters of the last collection or write-back, the way the replace run does.
+    ''' </summary>
+    Public Sub SubItogTranslator()
+        On Error Resume Next
+        With FOknoAutoRep
+            SubActivationProgram(FOknoAutoRep)
+            AddProgressText(.MSGProcessCompleted.Text)
+            Dim infomsg As String = .MSGProcessCompleted.Text + vbCrLf
+            infomsg = infomsg & "DText - " & TrCountDText & vbCrLf
+            infomsg = infomsg & "MText - " & TrCountMText & vbCrLf
+            infomsg = infomsg & "Dim-Text - " & TrCountDimText & vbCrLf
+            infomsg = infomsg & "MLeader - " & TrCountMLeader & vbCrLf
+            infomsg = infomsg & "Table - " & TrCountTableText & vbCrLf
+            infomsg = infomsg & "Attributes - " & TrCountAttributText & vbCrLf
+            MsgBox(infomsg, MsgBoxStyle.SystemModal Or MsgBoxStyle.Information, NamePrograma)
+        End With
+    End Sub
+
     ''' <summary>
     ''' Fills the translator grid with text collected from the drawing. Mode 1 first asks for two
     ''' corner points and passes them to every selection. Categories run in a fixed order, and each

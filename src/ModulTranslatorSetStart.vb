@@ -1,4 +1,18 @@
 Module ModulTranslatorSetStart
+    ''' <summary>
+    ''' Button handler: writes the grid's texts back into the active drawing by handle.
+    ''' </summary>
+    Sub SubSetTextTranslator()
+        On Error Resume Next
+        PrervatObrabotka = False
+        StartCAD(False)
+        If AppCADPodklusen = False Then Exit Sub
+        ThisDrawing = AppCAD.ActiveDocument
+        SubSetStart()
+        ThisDrawing.SendCommand("_REDRAW" & vbCr)
+        SubItogTranslator()
+    End Sub
+
     Sub SubSetStart()
         On Error Resume Next
 

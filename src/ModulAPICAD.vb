@@ -1,0 +1,77 @@
+''' <summary>
+''' The connection to the CAD program through its automation: the application, its brand and the
+''' drawing the replace and translator routines work on.
+''' </summary>
+Module ModulAPICAD
+    Public AppCAD As Object
+    Public AppCADMarka As String = ""
+    Public AppCADPodklusen As Boolean = False
+    Public ThisDrawing As Object
+
+    ''' <summary>
+    ''' Connects to the CAD program chosen in Combo_VersiaCAD: a running one first, else a new one.
+    ''' Tiho = True connects without telling the user; False shows every outcome. AppCADPodklusen
+    ''' is True only when the program answers and has a drawing open.
+    ''' </summary>
+    Public Sub StartCAD(ByVal Tiho As Boolean)
+        On Error Resume Next
+        Dim n As FOknoAutoRep = FOknoAutoRep
+        AppCADPodklusen = False
+        AppCADMarka = n.Combo_VersiaCAD.Text
+        Dim ProgId As String = FunctProgIdCAD()
+
+        AddProgressText(n.MSGOpenCAD.Text)
+        AppCAD = Nothing
+        Err.Clear()
+        AppCAD = GetObject(, ProgId)
+        If AppCAD Is Nothing Then
+            Err.Clear()
+            AppCAD = CreateObject(ProgId)
+            If AppCAD Is Nothing Then
+                AddProgressText("")
+                If Not Tiho Then MsgBox(n.MSGNotPosibleOpen.Text & vbCrLf & ProgId, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, NamePrograma)
+                Exit Sub
+            End If
+            AppCAD.Visible = True
+            If Not Tiho Then MsgBox(n.MSGCadNotOpen.Text & vbCrLf & n.MSGOkOpenCAD.Text, MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, NamePrograma)
+        End If
+        OleMessageFilter.Register()
+
+        Dim Chertez As Object = Nothing
+        Chertez = AppCAD.ActiveDocument
+        If Chertez Is Nothing Then
+            AddProgressText("")
+            If Not Tiho Then MsgBox(n.MSGNotOpenDrawing.Text, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, NamePrograma)
+            Exit Sub
+        End If
+        AddProgressText("")
+        AppCADPodklusen = True
+    End Sub
+
+    ''' <summary>
+    ''' The automation ProgId of the chosen brand. For AutoCAD the first item of Combo_NomerAutoCAD
+    ''' means the version-less ProgId; the others end in their version number, e.g. "2021 - 24".
+    ''' </summary>
+    Private Function FunctProgIdCAD() As String
+        Dim n As FOknoAutoRep = FOknoAutoRep
+        Select Case AppCADMarka
+            Case "nanoCAD" : Return "nanoCAD.Application"
+            Case "ZWCAD" : Return "ZWCAD.Application"
+            Case "BricsCAD" : Return "BricscadApp.AcadApplication"
+            Case "GstarCAD" : Return "GCAD.Application"
+            Case "ProgeCAD" : Return "ProgeCAD.Application"
+            Case "IntelliCAD" : Return "Icad.Application"
+        End Select
+        If n.Combo_NomerAutoCAD.SelectedIndex <= 0 Then Return "AutoCAD.Application"
+        Return "AutoCAD.Application." & Trim(Split(n.Combo_NomerAutoCAD.Text, "-")(1))
+    End Function
+
+    ''' <summary>
+    ''' Deletes the drawing's selection set of that name, if there is one, so that
+    ''' SelectionSets.Add(name) can't fail.
+    ''' </summary>
+    Public Sub SubDelSelectionSets(ByVal NameSelectionSets As String)
+        On Error Resume Next
+        ThisDrawing.SelectionSets.Item(NameSelectionSets).Delete()
+    End Sub
+End Module

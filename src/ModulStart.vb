@@ -1,0 +1,31 @@
+Module ModulStart
+    ''' <summary>
+    ''' The program's start: names, INI folder, language and the last profile are set before the
+    ''' main window is shown.
+    ''' </summary>
+    <STAThread()>
+    Public Sub Main()
+        On Error Resume Next
+        NamePrograma = "AutoReplaceCAD"
+        VersionPrograma = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString
+        NamePapkaINISaveOpen = "AutoReplaceCAD"
+        LangPrograma = "Eng"
+        EmailPrograma = ""
+        SaitPrograma = ""
+
+        PutiFailovSohranenia()
+        FilePolniiPutLang = PutPapkaSaveOpenINI & "\Lang.ini"
+        ActivLang = UniGetINI(FilePolniiPutLang, "Lang", "Lang", "en")
+        System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(ActivLang)
+
+        UstanovitRazdelitel()
+        FOknoAutoRep.SubStartFormAutoRep()
+        PoluchitSpisokProfilIni()
+        SubPoluchitINIProfilName()
+        SubGetProfil(FOknoAutoRep.MnuProfilCombo.Text, False)
+        SubPoluchitNastroikiFOknoNastrProgramm()
+        ZapuskProgrammi = True
+
+        Application.Run(FOknoAutoRep)
+    End Sub
+End Module

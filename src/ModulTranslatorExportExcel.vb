@@ -1,0 +1,68 @@
+Module ModulTranslatorExportExcel
+
+    ''' <summary>
+    ''' The counterpart of SubTranslatorImportExcel: row 1 holds the headers, each grid row follows
+    ''' from row 2 with columns 1 to 5 = number, object, handle, block, tag, column 6 = the text
+    ''' and column 7 = the text again, for the translator to overwrite.
+    ''' </summary>
+    Sub SubTranslatorExportExcel()
+        On Error Resume Next
+
+        Dim Result As String = FunctionDialogSaveFailExcel()
+        If Result = "" Then Exit Sub
+
+        Dim Form As FOknoAutoRep = FOknoAutoRep
+
+        Dim static_xlsApp, static_xlsBook, static_xlsSheet
+        static_xlsApp = CreateObject("Excel.Application")
+        static_xlsBook = static_xlsApp.Workbooks.Add()
+        static_xlsSheet = static_xlsBook.ActiveSheet
+
+        If Err.Number Then
+            MsgBox("Error export", MsgBoxStyle.Critical, NamePrograma)
+            Err.Clear()
+            static_xlsApp = Nothing
+            Exit Sub
+        End If
+
+        With Form.TranslatorTablica
+            For c As Integer = 0 To 5
+                static_xlsSheet.Cells(1, c + 1).Value = .Columns(c).HeaderText
+            Next
+            static_xlsSheet.Cells(1, 7).Value = .Columns(5).HeaderText
+
+            Form.TranslatorProgress.Maximum = .Rows.Count
+            Form.TranslatorProgress.Value = 0
+            Form.TranslatorProgress.Visible = True
+            For u As Integer = 0 To .Rows.Count - 1
+                Form.TranslatorProgress.Value += 1
+                For c As Integer = 0 To 5
+                    static_xlsSheet.Cells(u + 2, c + 1).Value = .Item(c, u).Value
+                Next
+                static_xlsSheet.Cells(u + 2, 7).Value = .Item(5, u).Value
+            Next
+            Form.TranslatorProgress.Visible = False
+        End With
+
+        static_xlsBook.SaveAs(Result)
+        static_xlsBook.Close(SaveChanges:=False)
+        static_xlsApp.Quit()
+
+        MsgBox(Form.MSGExportExcelOK.Text, vbSystemModal Or vbInformation, NamePrograma)
+        static_xlsApp = Nothing
+        Form = Nothing
+
+    End Sub
+
+    Private Function FunctionDialogSaveFailExcel() As String
+        On Error Resume Next
+
+        Dim FDialog As New Windows.Forms.SaveFileDialog
+        FDialog.Filter = "Excel (*.xlsx) |*.xlsx"
+
+        FunctionDialogSaveFailExcel = ""
+        If FDialog.ShowDialog() = DialogResult.OK Then FunctionDialogSaveFailExcel = FDialog.FileName
+
+    End Function
+
+End Module
