@@ -5,6 +5,11 @@ Module ModulStart
     ''' </summary>
     <STAThread()>
     Public Sub Main()
+        SubZapuskProgrammi()
+        Application.Run(FOknoAutoRep)
+    End Sub
+
+    Public Sub SubZapuskProgrammi()
         On Error Resume Next
         NamePrograma = "AutoReplaceCAD"
         VersionPrograma = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString
@@ -25,7 +30,5 @@ Module ModulStart
         SubGetProfil(FOknoAutoRep.MnuProfilCombo.Text, False)
         SubPoluchitNastroikiFOknoNastrProgramm()
         ZapuskProgrammi = True
-
-        Application.Run(FOknoAutoRep)
     End Sub
 End Module
