@@ -32,7 +32,7 @@ Partial Public Class FOknoAutoRep
 
         With Tablica
             'Настройка стиля таблицы
-            .ColumnCount = 4
+            .ColumnCount = 5
             .Columns(StolbecNomer).Width = 30
             .Columns(StolbecName).Width = 100
             .Columns(StolbecFullPut).Width = 100

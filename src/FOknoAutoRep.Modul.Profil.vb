@@ -91,7 +91,6 @@ L0:
             Dim NumberSelectProfil As Integer = 0
             NumberSelectProfil = .MnuProfilCombo.SelectedIndex
             .MnuProfilCombo.Items.RemoveAt(NumberSelectProfil)
-            .MnuProfilCombo.Items.RemoveAt(NumberSelectProfil)
             ' The section is cleared before rewriting so that keys beyond the shorter list do not
             ' reload.
             SubDeleteSectionINI(PutFileINI, "ListNameProfil")

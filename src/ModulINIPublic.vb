@@ -8,18 +8,68 @@ Module ModulINIPublic
 #Region "Параметры API запись и чтение строковые параметры из ini (Unicode) файла"
 
 #Region "Переменные и константы"
-    Private Declare Unicode Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringW" (ByVal lpApplicationName As String,
-                                                                                                         ByVal lpKeyName As String,
-                                                                                                         ByVal lpString As String,
-                                                                                                         ByVal lpFileName As String) As Integer
+    ''' <summary>
+    ''' Does the work of the Windows function of that name on the file: "[Section]" lines and
+    ''' "key=value" lines, kept in UTF-16 with a byte-order mark. It adds or replaces the key,
+    ''' creating the section and the file when missing; a Nothing key removes the whole section and
+    ''' a Nothing value removes the key. Names match without regard to case.
+    ''' </summary>
+    Private Function WritePrivateProfileString(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
+        Dim Stroki As New List(Of String)
+        If File.Exists(lpFileName) Then Stroki.AddRange(File.ReadAllLines(lpFileName))
+        Dim Nachalo, Konec, Kluch As Integer
+        SubNaitiKluchINI(Stroki, lpApplicationName, lpKeyName, Nachalo, Konec, Kluch)
+        If lpKeyName Is Nothing Then
+            If Nachalo >= 0 Then Stroki.RemoveRange(Nachalo, Konec - Nachalo)
+        ElseIf lpString Is Nothing Then
+            If Kluch >= 0 Then Stroki.RemoveAt(Kluch)
+        ElseIf Kluch >= 0 Then
+            Stroki(Kluch) = lpKeyName & "=" & lpString
+        ElseIf Nachalo >= 0 Then
+            Stroki.Insert(Konec, lpKeyName & "=" & lpString)
+        Else
+            Stroki.Add("[" & lpApplicationName & "]")
+            Stroki.Add(lpKeyName & "=" & lpString)
+        End If
+        File.WriteAllLines(lpFileName, Stroki, Encoding.Unicode)
+        Return 1
+    End Function
 
+    ''' <summary>
+    ''' Does the work of the Windows function of that name: the key's value, or lpDefault when the
+    ''' file, section or key is missing, comes back in lpReturnedString (at most nSize - 1
+    ''' characters) and its length is returned.
+    ''' </summary>
+    Private Function GetPrivateProfileString(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByRef lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
+        Dim Znachenie As String = lpDefault
+        If File.Exists(lpFileName) Then
+            Dim Stroki As New List(Of String)(File.ReadAllLines(lpFileName))
+            Dim Nachalo, Konec, Kluch As Integer
+            SubNaitiKluchINI(Stroki, lpApplicationName, lpKeyName, Nachalo, Konec, Kluch)
+            If Kluch >= 0 Then Znachenie = Mid(Stroki(Kluch), InStr(Stroki(Kluch), "=") + 1).Trim()
+        End If
+        lpReturnedString = Left(Znachenie, nSize - 1)
+        Return Len(lpReturnedString)
+    End Function
 
-    Private Declare Unicode Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringW" (ByVal lpApplicationName As String,
-                                                                                                        ByVal lpKeyName As String,
-                                                                                                        ByVal lpDefault As String,
-                                                                                                        ByVal lpReturnedString As String,
-                                                                                                        ByVal nSize As Integer,
-                                                                                                        ByVal lpFileName As String) As Integer
+    ''' <summary>
+    ''' Finds the section's lines: Nachalo is its "[Section]" line, Konec the line after its last
+    ''' non-blank line, StrokaKluch the key's line (each -1 when missing).
+    ''' </summary>
+    Private Sub SubNaitiKluchINI(ByVal Stroki As List(Of String), ByVal Sekcia As String, ByVal Kluch As String, ByRef Nachalo As Integer, ByRef Konec As Integer, ByRef StrokaKluch As Integer)
+        Nachalo = -1 : Konec = -1 : StrokaKluch = -1
+        For i As Integer = 0 To Stroki.Count - 1
+            Dim Stroka As String = Stroki(i).Trim()
+            If Stroka.StartsWith("[") Then
+                If Nachalo >= 0 Then Exit For
+                If String.Equals(Stroka, "[" & Sekcia & "]", StringComparison.OrdinalIgnoreCase) Then Nachalo = i : Konec = i + 1
+            ElseIf Nachalo >= 0 AndAlso Stroka <> "" Then
+                Konec = i + 1
+                Dim Ravno As Integer = InStr(Stroka, "=")
+                If Kluch IsNot Nothing AndAlso Ravno > 0 AndAlso String.Equals(Left(Stroka, Ravno - 1).Trim(), Kluch, StringComparison.OrdinalIgnoreCase) Then StrokaKluch = i
+            End If
+        Next
+    End Sub
 
 #End Region
 
