@@ -181,6 +181,25 @@ Partial Public Class FOknoAutoRep
     SubPereNumerovatStolbec(Tablica, StolbecNomer)
 
   End Sub
+  ''' <summary>
+  ''' Mono's grid sorts by plain text without raising SortCompare, so the rows are put in the same
+  ''' natural order here once the grid has sorted them, and renumbered.
+  ''' </summary>
+  Private Sub TablicaFile_Sorted(sender As Object, e As EventArgs) Handles Tablica.Sorted
+    On Error Resume Next
+    Dim Stolbec As Integer = Tablica.SortedColumn.Index
+    Dim Napravlenie As Integer = If(Tablica.SortOrder = SortOrder.Descending, -1, 1)
+    For i As Integer = 1 To Tablica.Rows.Count - 1
+      Dim j As Integer = i
+      Do While j > 0 AndAlso Napravlenie * StrCmpLogicalW(CStr(Tablica.Item(Stolbec, j - 1).Value), CStr(Tablica.Item(Stolbec, j).Value)) > 0
+        Dim Stroka As DataGridViewRow = Tablica.Rows(j)
+        Tablica.Rows.Remove(Stroka)
+        Tablica.Rows.Insert(j - 1, Stroka)
+        j -= 1
+      Loop
+    Next
+    SubPereNumerovatStolbec(Tablica, StolbecNomer)
+  End Sub
   Private Sub TablicaFile_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles Tablica.CellClick
     On Error Resume Next
     If Tablica.Rows.Count = 0 Then

@@ -36,7 +36,8 @@ Public Class Otvetchik
             Dim Otvet As String = If(Otvety.Count > 0, Otvety.Dequeue(), Nothing)
             Dim Knopka As String = Otvet
             If Otvet IsNot Nothing AndAlso Otvet.Contains("|") Then
-                Dim Pole = Elementy(Okno).FirstOrDefault(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox)
+                Dim Polia = Elementy(Okno).Where(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox).ToList()
+                Dim Pole = If(Polia.FirstOrDefault(Function(c) c.Focused), Polia.FirstOrDefault())
                 If Pole IsNot Nothing Then Pole.Text = Otvet.Split("|"c)(0)
                 Knopka = Otvet.Split("|"c)(1)
             End If

@@ -25,3 +25,26 @@ Public Module Programma
         Application.DoEvents()
     End Sub
 End Module
+
+Public Module Faili
+    ''' <summary>A new empty folder under the test's APPDATA folder.</summary>
+    Public Function NovaiaPapka(Name As String) As String
+        Dim Put As String = IO.Path.Combine(PapkaAppData, Name & "." & Guid.NewGuid().ToString("N").Substring(0, 6))
+        IO.Directory.CreateDirectory(Put)
+        Return Put
+    End Function
+
+    ''' <summary>Makes the files (relative names, subfolders allowed) and returns their paths.</summary>
+    Public Function SozdatFaili(Papka As String, ParamArray Imena As String()) As String()
+        Return Imena.Select(Function(Imia)
+                                Dim Put As String = IO.Path.Combine(Papka, Imia)
+                                IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Put))
+                                IO.File.WriteAllText(Put, "0" & vbLf & "EOF" & vbLf)
+                                Return Put
+                            End Function).ToArray()
+    End Function
+
+    Public Function Kolonka(Grid As DataGridView, Stolbec As Integer) As String
+        Return String.Join(",", Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(Stolbec).Value)))
+    End Function
+End Module
