@@ -1,0 +1,140 @@
+Public Class TestSpiski
+    <Fact>
+    Public Sub SpisokFailovDobavlenieDublikatySortirovkaOtmetkiIFailAlisp()
+        Dim o = Okno
+        Dim Papka As String = NovaiaPapka("list")
+        Dim Faili = SozdatFaili(Papka, "file10.dwg", "file2.dwg", "note.txt", "sub/deep.dxf")
+        o.Tablica.Rows.Clear()
+        o.Check_VlozeniiPapki.Checked = False
+        SubTablDobavitFileDrop({Papka})
+        Assert.Equal(2, o.Tablica.Rows.Count)
+        o.Check_VlozeniiPapki.Checked = True
+        SubTablDobavitFileDrop({Papka, Faili(3)})
+        Using Otvet As New Otvetchik("OK")
+            SubPoiskDublikatovTablNameFile()
+            Assert.Contains("file2.dwg", Otvet.Vse)
+        End Using
+        o.Tablica.Sort(o.Tablica.Columns(StolbecName), ComponentModel.ListSortDirection.Ascending)
+        Assert.Equal("deep.dxf,file2.dwg,file10.dwg", Kolonka(o.Tablica, StolbecName))
+        Assert.Equal("1,2,3", Kolonka(o.Tablica, StolbecNomer))
+
+        o.Button_OtmetitVse.PerformClick()
+        o.Tablica.Item(StolbecStart, 1).Value = False
+        o.Button_OtmetitInversia.PerformClick()
+        Assert.Equal("False,True,False", Kolonka(o.Tablica, StolbecStart))
+
+        Dim Spisok As String = IO.Path.Combine(Papka, "list.alisp")
+        Using New Otvetchik(Spisok & "|Save", "OK")
+            o.Button_SaveSpisokFile.PerformClick()
+        End Using
+        o.Button_DeleteAll.PerformClick()
+        Using New Otvetchik(Spisok & "|Open", "OK")
+            o.Button_OpenSpisokFile.PerformClick()
+        End Using
+        Assert.Equal("deep.dxf,file2.dwg,file10.dwg", Kolonka(o.Tablica, StolbecName))
+        Assert.Equal(Faili(1), o.Tablica.Item(StolbecFullPut, 1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub TablicaZamenVstavkaIzBuferaIFailTrep()
+        Dim o = Okno
+        Dim t = o.TextTablica
+        t.Rows.Clear()
+        o.Button_SozdatStroku.PerformClick()
+        t.CurrentCell = t.Item(1, 0)
+        Clipboard.SetText("cat" & vbTab & "dog" & vbCrLf & "red" & vbTab & "blue" & vbCrLf)
+        o.Button_AddExcel.PerformClick()
+        Assert.Equal("cat,red", Kolonka(t, 1))
+        Assert.Equal("dog,blue", Kolonka(t, 2))
+        Assert.Equal("1,2", Kolonka(t, 0))
+        Clipboard.SetText("no line break")
+        Using Otvet As New Otvetchik("OK")
+            o.Button_AddExcel.PerformClick()
+            Assert.Contains(o.MSGBuferPusto.Text, Otvet.Vse)
+        End Using
+        o.Check_AtributiText.Checked = True
+        Assert.True(t.Columns("TextColumnAtribut").Visible)
+        t.Item(3, 1).Value = "TAG"
+
+        Dim Fail As String = IO.Path.Combine(NovaiaPapka("trep"), "list.trep")
+        Using New Otvetchik(Fail & "|Save", "OK")
+            o.Button_SaveSpisokTextFile.PerformClick()
+        End Using
+        o.Button_UdalitALL.PerformClick()
+        Assert.Equal(0, t.Rows.Count)
+        Using New Otvetchik(Fail & "|Open", "OK")
+            o.Button_OpenSpisokTextFile.PerformClick()
+        End Using
+        Assert.Equal("cat,red", Kolonka(t, 1))
+        Assert.Equal(",TAG", Kolonka(t, 3))
+        o.Check_AtributiText.Checked = False
+    End Sub
+
+    <Fact>
+    Public Sub ProfiliDobavlenieOtkazPerekluchenieUdalenie()
+        Dim o = Okno
+        o.Check_RazmeriText.Checked = False
+        Using New Otvetchik("Start|OK", "Yes", "OK")
+            o.MnuProfilAdd.PerformClick()
+        End Using
+        Using Otvet As New Otvetchik("a/b|OK", "OK", "Work|OK", "OK")
+            o.MnuProfilAdd.PerformClick()
+            Assert.Contains("Error = > < |", Otvet.Vse)
+        End Using
+        Assert.Equal("Work", o.MnuProfilCombo.Text)
+        o.Check_RazmeriText.Checked = True
+        Using New Otvetchik("Work|OK", "Yes", "OK")
+            o.MnuProfilAdd.PerformClick()
+        End Using
+        o.MnuProfilCombo.Text = "Start"
+        Assert.False(o.Check_RazmeriText.Checked)
+        o.MnuProfilCombo.Text = "Work"
+        Assert.True(o.Check_RazmeriText.Checked)
+
+        Using New Otvetchik("Yes", "OK")
+            o.MnuProfilDelete.PerformClick()
+        End Using
+        Assert.Equal("Start", o.MnuProfilCombo.Text)
+        Assert.DoesNotContain("Work", o.MnuProfilCombo.Items.Cast(Of Object).Select(Function(x) CStr(x)))
+        Assert.DoesNotContain("Work", IO.File.ReadAllText(PutPapkaSaveOpenINI & "\ProfilList.ini"))
+        Using Otvet As New Otvetchik("Yes", "OK")
+            o.MnuProfilDelete.PerformClick()
+            Assert.Contains(o.MSGNoDeleteProfil.Text, Otvet.Vse)
+        End Using
+        Assert.Equal("Start", o.MnuProfilCombo.Text)
+    End Sub
+
+    <Fact>
+    Public Sub NastroikiNovostiIazykIPapkaZhurnala()
+        Dim o = Okno
+        Dim n = Global.AutoReplaceCAD.My.MyProject.Forms.FOknoNastrProgramm
+        o.MnuOption.PerformClick()
+        n.Check_IgnorDublicatNameFile.Checked = False
+        n.Button_PoUmolsaniu.PerformClick()
+        Using New Otvetchik("OK")
+            n.Button_Save.PerformClick()
+        End Using
+        Assert.Equal("1", UniGetINI(PutPapkaSaveOpenINI & "\FormNastroika.ini", "FormNastroika", "CheckIgnorDublicatNameFile", ""))
+        Using Otvet As New Otvetchik("OK")
+            n.Button_ShowNews.PerformClick()
+            Assert.Contains("news server", Otvet.Vse)
+        End Using
+        n.Close()
+        Assert.True(o.Enabled)
+
+        Using Otvet As New Otvetchik("No")
+            o.MnuLangCombo.Text = "French"
+            Assert.Contains("Restart", Otvet.Vse)
+        End Using
+        Assert.Equal("fr", UniGetINI(FilePolniiPutLang, "Lang", "Lang", ""))
+        Using New Otvetchik("No")
+            o.MnuLangCombo.Text = "English"
+        End Using
+
+        o.Text_LogFolder.Text = IO.Path.Combine(PapkaAppData, "no such folder")
+        Using Otvet As New Otvetchik("OK")
+            o.Button_OpenFolderLog.PerformClick()
+            Assert.Contains(o.MSGNotFoundFolderLog.Text, Otvet.Vse)
+        End Using
+    End Sub
+End Class
