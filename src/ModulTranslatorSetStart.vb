@@ -132,12 +132,6 @@ Module ModulTranslatorSetStart
             TrCountAttributText += 1
         End If
 
-        'AcDbAttribut
-        If PoiskObject = "AcDbAttribut" Then
-            Obj.TextString = PoiskTEXT
-            TrCountAttributText += 1
-        End If
-
         Form = Nothing
 
     End Sub
