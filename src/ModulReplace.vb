@@ -71,6 +71,16 @@ Module ModulReplace
             End If
 
             SubActivationProgram(FOknoAutoRep)
+            SubPokazatItog(CountDText, CountMText, CountDimText, CountMLeader, CountTableText, CountAttributText)
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' The summary after a run: the completed message with the six counters of changed texts.
+    ''' </summary>
+    Public Sub SubPokazatItog(ByVal CountDText As Integer, ByVal CountMText As Integer, ByVal CountDimText As Integer, ByVal CountMLeader As Integer, ByVal CountTableText As Integer, ByVal CountAttributText As Integer)
+        On Error Resume Next
+        With FOknoAutoRep
             AddProgressText(.MSGProcessCompleted.Text)
             Dim infomsg As String
             infomsg = ""

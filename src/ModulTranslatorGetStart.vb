@@ -30,26 +30,8 @@ Module ModulTranslatorGetStart
         If AppCADPodklusen = False Then Exit Sub
         ThisDrawing = AppCAD.ActiveDocument
         SubGetViborTranslator(Mode)
-        SubItogTranslator()
-    End Sub
-
-    ''' <summary>
-    ''' Shows the counters of the last collection or write-back, the way the replace run does.
-    ''' </summary>
-    Public Sub SubItogTranslator()
-        On Error Resume Next
-        With FOknoAutoRep
-            SubActivationProgram(FOknoAutoRep)
-            AddProgressText(.MSGProcessCompleted.Text)
-            Dim infomsg As String = .MSGProcessCompleted.Text + vbCrLf
-            infomsg = infomsg & "DText - " & TrCountDText & vbCrLf
-            infomsg = infomsg & "MText - " & TrCountMText & vbCrLf
-            infomsg = infomsg & "Dim-Text - " & TrCountDimText & vbCrLf
-            infomsg = infomsg & "MLeader - " & TrCountMLeader & vbCrLf
-            infomsg = infomsg & "Table - " & TrCountTableText & vbCrLf
-            infomsg = infomsg & "Attributes - " & TrCountAttributText & vbCrLf
-            MsgBox(infomsg, MsgBoxStyle.SystemModal Or MsgBoxStyle.Information, NamePrograma)
-        End With
+        SubActivationProgram(FOknoAutoRep)
+        SubPokazatItog(TrCountDText, TrCountMText, TrCountDimText, TrCountMLeader, TrCountTableText, TrCountAttributText)
     End Sub
 
     ''' <summary>

@@ -10,7 +10,8 @@ Module ModulTranslatorSetStart
         ThisDrawing = AppCAD.ActiveDocument
         SubSetStart()
         ThisDrawing.SendCommand("_REDRAW" & vbCr)
-        SubItogTranslator()
+        SubActivationProgram(FOknoAutoRep)
+        SubPokazatItog(TrCountDText, TrCountMText, TrCountDimText, TrCountMLeader, TrCountTableText, TrCountAttributText)
     End Sub
 
     Sub SubSetStart()
