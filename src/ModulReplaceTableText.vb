@@ -33,7 +33,7 @@ Module ModulReplaceTableText
 			Dim TableRows As Integer = OneCADDimension.Rows
 			Dim TableColumns As Integer = OneCADDimension.Columns
 			Dim ColumnIndex As Integer
-			For r As Integer = 0 To TableRows
+			For r As Integer = 0 To TableRows - 1
 				For ColumnIndex = 0 To TableColumns - 1
 					Dim strTOldText As String = OneCADDimension.GetText(r, ColumnIndex)
 					CheckZamena = False

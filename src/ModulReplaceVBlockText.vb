@@ -110,7 +110,7 @@ Module ModulReplaceVBlockText
 						Dim TableRows As Integer = CADEnt.Rows
 						Dim TableColumns As Integer = CADEnt.Columns
 						Dim ColumnIndex As Integer
-						For r As Integer = 0 To TableRows
+						For r As Integer = 0 To TableRows - 1
 							For ColumnIndex = 0 To TableColumns - 1
 								Dim strTOldText As String = CADEnt.GetText(r, ColumnIndex)
 								Dim CheckTZamena As Boolean = False

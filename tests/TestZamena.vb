@@ -12,7 +12,7 @@ Public Class TestZamena
     Private Shared Sub Zamenit(ParamArray Chisla As Object())
         Using o As New Otvetchik("OK", "OK")
             SubZapuskReplace()
-            Assert.Contains(Itog(Chisla), o.Vse)
+            Assert.True(o.Vse.Contains(Itog(Chisla)), o.Vse)
         End Using
     End Sub
 
@@ -50,6 +50,12 @@ Public Class TestZamena
         Okno.Check_UchitivatRegistr.Checked = True
         Zamenit(2, 0, 0, 0, 0, 0)
         Est(IO.File.ReadAllText(Put), {"NEW on sheet", "NEW frame", "OLD text", "OLDER text, old", "OLD in block"}, {"NEW text"})
+
+        ' A table's cells are counted once each, the last row's too.
+        Nastroit("T", "d|dd")
+        Okno.Option_ActiveDoc.Checked = True
+        Zamenit(0, 0, 0, 0, 3, 0)
+        Est(IO.File.ReadAllText(Put), {"Headd OLdd", "OLdd c", "dd"}, {"d"})
     End Sub
 
     <Fact>
