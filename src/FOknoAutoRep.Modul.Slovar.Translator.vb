@@ -24,7 +24,7 @@ Module FOknoAutoRepModulSpisokTranslator
                 ' so skipped keys leave no gaps in the grid.
                 If Pusto Then
                     DataList.Rows.Add()
-                    Dim Map As Object = Split(ListPut, ";:;")
+                    Dim Map As Object = FunctRazbitStrokuTranslator(ListPut)
                     For n As Integer = 0 To DataList.Columns.Count - 1
                         ' Fields beyond the grid's columns are dropped, and missing trailing
                         ' fields leave cells empty. For example, "a;:;b" in a three-column grid
@@ -72,6 +72,15 @@ Module FOknoAutoRepModulSpisokTranslator
         DataList = Nothing
         MsgBox(FOknoAutoRep.MSGSaveListTranslator.Text, MsgBoxStyle.Information, NamePrograma)
     End Sub
+    ''' <summary>
+    ''' Splits a saved translator row into its six cells. A table cell's handle
+    ''' "handle;:;row;:;column" holds the separator itself, so its three parts are joined again.
+    ''' </summary>
+    Public Function FunctRazbitStrokuTranslator(ByVal Stroka As String) As Object
+        Dim Map As Object = Split(Stroka, ";:;")
+        If UBound(Map) = 7 Then Map = New String() {Map(0), Map(1), Map(2) & ";:;" & Map(3) & ";:;" & Map(4), Map(5), Map(6), Map(7)}
+        Return Map
+    End Function
     ''' <summary>
     ''' Returns "" on cancel, which callers treat as "do nothing".
     ''' </summary>

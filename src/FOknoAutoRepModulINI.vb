@@ -265,7 +265,7 @@ Module FOknoAutoRepModulINI
                     If InStr(1, StrokaPeredachi, ";:;") <> 0 Then
                         .Rows.Add()
                         Dim MasZn
-                        MasZn = Split(StrokaPeredachi, ";:;")
+                        MasZn = FunctRazbitStrokuTranslator(StrokaPeredachi)
                         For iColumn = 0 To .Columns.Count - 1
                             If iColumn <= UBound(MasZn) Then
                                 .Item(iColumn, iRow).Value = CStr(MasZn(iColumn))

@@ -59,8 +59,6 @@ Module ModulTranslatorGetStart
 GoGetStaticPoint:
             Err.Clear()
             pt1 = ThisDrawing.Utility.GetPoint(, StaticPoint)
-            Application.DoEvents()
-            Application.DoEvents()
             ' This error code ends the command without collecting anything. Any other error
             ' repeats the same prompt.
             If Err.Number = -2147352567 Then
@@ -69,20 +67,23 @@ GoGetStaticPoint:
             ElseIf Err.Number <> 0 Then
                 GoTo GoGetStaticPoint
             End If
+            ' Repaint handlers that DoEvents runs clear Err, so it comes after the check.
+            Application.DoEvents()
+            Application.DoEvents()
 
 GoGetRunPoint:
             Err.Clear()
             ' GetCorner takes pt1 as its base, so the second point is picked relative to the
             ' first.
             pt2 = ThisDrawing.Utility.GetCorner(pt1, RunPoint)
-            Application.DoEvents()
-            Application.DoEvents()
             If Err.Number = -2147352567 Then
                 Err.Clear()
                 Exit Sub
             ElseIf Err.Number <> 0 Then
                 GoTo GoGetRunPoint
             End If
+            Application.DoEvents()
+            Application.DoEvents()
         End If
 
         If Mode = 1 Then
