@@ -2,7 +2,8 @@
 ''' Answers the modal windows (message boxes, input boxes, file and folder dialogs) that the
 ''' program's own code opens while a test runs: a UI-thread timer finds each new one, keeps its
 ''' texts and answers it with the next given answer. An answer is a button's text ("OK", "Yes",
-''' "No", "Cancel"), or "value|button" to type value into the window's first text field first.
+''' "No", "Cancel"), or "value|button" to type value into the window's first text field first
+''' (a file dialog's file name box: "/tmp/x.xlsx|Save", "/tmp/x.xlsx|Open").
 ''' Once the answers run out, each window is answered "Cancel", else "OK".
 ''' </summary>
 Public Class Otvetchik
@@ -36,7 +37,8 @@ Public Class Otvetchik
             Dim Otvet As String = If(Otvety.Count > 0, Otvety.Dequeue(), Nothing)
             Dim Knopka As String = Otvet
             If Otvet IsNot Nothing AndAlso Otvet.Contains("|") Then
-                Dim Pole = Elementy(Okno).FirstOrDefault(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox)
+                ' Mono's file dialogs put the file-type list (a DropDownList) before the file name box.
+                Dim Pole = Elementy(Okno).FirstOrDefault(Function(c) TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso DirectCast(c, ComboBox).DropDownStyle <> ComboBoxStyle.DropDownList))
                 If Pole IsNot Nothing Then Pole.Text = Otvet.Split("|"c)(0)
                 Knopka = Otvet.Split("|"c)(1)
             End If
