@@ -22,6 +22,7 @@ Module ModulAPICAD
 
         AddProgressText(n.MSGOpenCAD.Text)
         AppCAD = Nothing
+        Dim Zapushen As Boolean = False
         Err.Clear()
         AppCAD = GetObject(, ProgId)
         If AppCAD Is Nothing Then
@@ -33,15 +34,17 @@ Module ModulAPICAD
                 Exit Sub
             End If
             AppCAD.Visible = True
-            If Not Tiho Then MsgBox(n.MSGCadNotOpen.Text & vbCrLf & n.MSGOkOpenCAD.Text, MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, NamePrograma)
+            Zapushen = True
         End If
         OleMessageFilter.Register()
 
+        ' A program started just now is told apart from a running one that has no drawing open.
         Dim Chertez As Object = Nothing
         Chertez = AppCAD.ActiveDocument
         If Chertez Is Nothing Then
             AddProgressText("")
-            If Not Tiho Then MsgBox(n.MSGNotOpenDrawing.Text, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, NamePrograma)
+            If Not Tiho And Zapushen Then MsgBox(n.MSGCadNotOpen.Text & vbCrLf & n.MSGOkOpenCAD.Text, MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, NamePrograma)
+            If Not Tiho And Not Zapushen Then MsgBox(n.MSGNotOpenDrawing.Text, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, NamePrograma)
             Exit Sub
         End If
         AddProgressText("")

@@ -29,7 +29,10 @@ Module ModulTranslatorGetStart
         StartCAD(False)
         If AppCADPodklusen = False Then Exit Sub
         ThisDrawing = AppCAD.ActiveDocument
+        ' ItemObject stays -1 when the collection stops before it starts, as on a cancelled pick.
+        ItemObject = -1
         SubGetViborTranslator(Mode)
+        If ItemObject = -1 Then Exit Sub
         SubActivationProgram(FOknoAutoRep)
         SubPokazatItog(TrCountDText, TrCountMText, TrCountDimText, TrCountMLeader, TrCountTableText, TrCountAttributText)
     End Sub
