@@ -44,6 +44,21 @@ Public Module Faili
                             End Function).ToArray()
     End Function
 
+    ''' <summary>
+    ''' Saves a grid's list to the file with the Save button, empties the grid with the clear
+    ''' button and opens the file back with the Open button, answering the dialogs and messages.
+    ''' </summary>
+    Public Sub SohranitOchistitOtkryt(Fail As String, Grid As DataGridView, Sohranit As Button, Ochistit As Button, Otkryt As Button)
+        Using New Otvetchik(Fail & "|Save", "OK")
+            Sohranit.PerformClick()
+        End Using
+        Ochistit.PerformClick()
+        Assert.Equal(0, Grid.Rows.Count)
+        Using New Otvetchik(Fail & "|Open", "OK")
+            Otkryt.PerformClick()
+        End Using
+    End Sub
+
     Public Function Kolonka(Grid As DataGridView, Stolbec As Integer) As String
         Return String.Join(",", Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(Stolbec).Value)))
     End Function

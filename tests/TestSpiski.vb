@@ -24,13 +24,7 @@ Public Class TestSpiski
         Assert.Equal("False,True,False", Kolonka(o.Tablica, StolbecStart))
 
         Dim Spisok As String = IO.Path.Combine(Papka, "list.alisp")
-        Using New Otvetchik(Spisok & "|Save", "OK")
-            o.Button_SaveSpisokFile.PerformClick()
-        End Using
-        o.Button_DeleteAll.PerformClick()
-        Using New Otvetchik(Spisok & "|Open", "OK")
-            o.Button_OpenSpisokFile.PerformClick()
-        End Using
+        SohranitOchistitOtkryt(Spisok, o.Tablica, o.Button_SaveSpisokFile, o.Button_DeleteAll, o.Button_OpenSpisokFile)
         Assert.Equal("deep.dxf,file2.dwg,file10.dwg", Kolonka(o.Tablica, StolbecName))
         Assert.Equal(Faili(1), o.Tablica.Item(StolbecFullPut, 1).Value)
     End Sub
@@ -57,14 +51,7 @@ Public Class TestSpiski
         t.Item(3, 1).Value = "TAG"
 
         Dim Fail As String = IO.Path.Combine(NovaiaPapka("trep"), "list.trep")
-        Using New Otvetchik(Fail & "|Save", "OK")
-            o.Button_SaveSpisokTextFile.PerformClick()
-        End Using
-        o.Button_UdalitALL.PerformClick()
-        Assert.Equal(0, t.Rows.Count)
-        Using New Otvetchik(Fail & "|Open", "OK")
-            o.Button_OpenSpisokTextFile.PerformClick()
-        End Using
+        SohranitOchistitOtkryt(Fail, t, o.Button_SaveSpisokTextFile, o.Button_UdalitALL, o.Button_OpenSpisokTextFile)
         Assert.Equal("cat,red", Kolonka(t, 1))
         Assert.Equal(",TAG", Kolonka(t, 3))
         o.Check_AtributiText.Checked = False

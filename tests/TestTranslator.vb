@@ -67,14 +67,7 @@ Public Class TestTranslator
         Dim Bylo = String.Join(vbLf, t.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)))))
         Dim Fail = IO.Path.Combine(NovaiaPapka("ttor"), "list.ttor")
         Okno.TabViborImport.SelectedIndex = 1
-        Using New Otvetchik(Fail & "|Save", "OK")
-            Okno.Button_SaveSpisokTranslatorFile.PerformClick()
-        End Using
-        Okno.Button_UdalitALLTranslator.PerformClick()
-        Assert.Equal(0, t.Rows.Count)
-        Using New Otvetchik(Fail & "|Open", "OK")
-            Okno.Button_OpenSpisokTranslatorFile.PerformClick()
-        End Using
+        SohranitOchistitOtkryt(Fail, t, Okno.Button_SaveSpisokTranslatorFile, Okno.Button_UdalitALLTranslator, Okno.Button_OpenSpisokTranslatorFile)
         Okno.TabViborImport.SelectedIndex = 0
         Assert.Equal(Bylo, String.Join(vbLf, t.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value))))))
     End Sub
