@@ -42,7 +42,7 @@ Public Class TestTranslator
         Nastroit("DMRVTA")
         Sobrat(5, "OK")
         Stroka("101").Cells(5).Value = "Text one"
-        Stroka("111").Cells(5).Value = "Multi"
+        Stroka("111").Cells(5).Value = "Multi" & vbCrLf & "line"
         Stroka("121").Cells(5).Value = "Dim text"
         Stroka("131").Cells(5).Value = "Leader"
         Stroka("141;:;1;:;0").Cells(5).Value = "Cell"
@@ -52,7 +52,7 @@ Public Class TestTranslator
             Assert.Contains("DText - 4" & vbCrLf & "MText - 2" & vbCrLf & "Dim-Text - 1" & vbCrLf & "MLeader - 2" & vbCrLf & "Table - 4" & vbCrLf & "Attributes - 3", o.Vse)
         End Using
         Dim Fail = IO.File.ReadAllText(Put).Replace(vbCr, "")
-        For Each s In {"Text one", "Multi", "Dim text", "Leader", "Cell", "Attribute", "Head OLD", "OLD code"}
+        For Each s In {"Text one", "Multi\Pline", "Dim text", "Leader", "Cell", "Attribute", "Head OLD", "OLD code"}
             Assert.Contains(vbLf & s & vbLf, Fail)
         Next
         Assert.DoesNotContain("OLD text", Fail)

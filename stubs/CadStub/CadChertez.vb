@@ -206,7 +206,17 @@ End Class
 Friend Class CadPara
     Friend ReadOnly KodStroka As String
     Friend ReadOnly Kod As Integer
-    Friend Znach As String
+    Private ZnachPole As String
+
+    ''' <summary>The value line. A line break, which a value line can't hold, is kept as the paragraph code \P.</summary>
+    Friend Property Znach As String
+        Get
+            Return ZnachPole
+        End Get
+        Set(value As String)
+            ZnachPole = If(value, "").Replace(vbCrLf, "\P").Replace(vbCr, "\P").Replace(vbLf, "\P")
+        End Set
+    End Property
 
     Friend Sub New(StrokaKoda As String, Znachenie As String)
         KodStroka = StrokaKoda
