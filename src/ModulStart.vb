@@ -1,22 +1,20 @@
 Module ModulStart
-    ''' <summary>
-    ''' The program's start: names, INI folder, language and the last profile are set before the
-    ''' main window is shown.
-    ''' </summary>
     <STAThread()>
     Public Sub Main()
         SubZapuskProgrammi()
         Application.Run(FOknoAutoRep)
     End Sub
 
+    ''' <summary>
+    ''' The program's start: names, INI folder, language and the last profile are set before the
+    ''' main window is shown.
+    ''' </summary>
     Public Sub SubZapuskProgrammi()
         On Error Resume Next
         NamePrograma = "AutoReplaceCAD"
         VersionPrograma = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString
         NamePapkaINISaveOpen = "AutoReplaceCAD"
         LangPrograma = "Eng"
-        EmailPrograma = ""
-        SaitPrograma = ""
 
         PutiFailovSohranenia()
         FilePolniiPutLang = PutPapkaSaveOpenINI & "\Lang.ini"
