@@ -194,6 +194,7 @@ Partial Public Class FOknoAutoRep
         Dim result As Integer = MsgBox("Restart program !!!", MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation, NamePrograma)
 
         If result = vbYes Then
+            CloseProgramm()
             Application.Restart()
         End If
 

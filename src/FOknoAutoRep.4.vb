@@ -224,7 +224,7 @@ Partial Public Class FOknoAutoRep
     If (dragIndex > -1) Then
 
       'If the drag operation was a move then remove and insert the row.
-      If e.Effect = DragDropEffects.Move Then
+      If e.Effect = DragDropEffects.Move And e.Data.GetDataPresent(GetType(DataGridViewRow)) Then
         Dim rowToMove As DataGridViewRow = e.Data.GetData(GetType(DataGridViewRow))
         ' A row cannot sit in the grid twice, so it is removed from its old index before being
         ' inserted at the target.

@@ -28,7 +28,7 @@ Module FOknoAutoRepModulSpisokFile
                     For n As Integer = 0 To DataList.Columns.Count - 1
                         ' Only as many fields as the grid has columns are used. For example,
                         ' "p;:;q" in a three-column grid leaves the third cell empty.
-                        If n <= UBound(Map) Then DataList.Item(n, Stroka).Value = CStr(Map(n))
+                        If n <= UBound(Map) Then DataList.Item(n, Stroka).Value = If(n = StolbecStart, CObj(CBool(Map(n))), CStr(Map(n)))
                     Next
                     Stroka += 1
                 End If

@@ -30,7 +30,8 @@ Module FOknoAutoRepModul
           End If
         Next j
       Next i
-      ' Selects the last row after the removals.
+      ' Renumbers, then selects the last row after the removals.
+      SubPereNumerovatStolbec(.Tablica, StolbecNomer)
       SubVidelitStroku(FOknoAutoRep.Tablica, .Tablica.Rows.Count - 1)
 
       If DistansiaSovpala Then

@@ -218,7 +218,7 @@ Module FOknoAutoRepModulINI
                             ' Pieces beyond the last column are ignored, and missing pieces leave
                             ' the trailing cells empty.
                             If iColumn <= UBound(MasZn) Then
-                                .Item(iColumn, iRow).Value = CStr(MasZn(iColumn))
+                                .Item(iColumn, iRow).Value = If(iColumn = StolbecStart, CObj(CBool(MasZn(iColumn))), CStr(MasZn(iColumn)))
                             End If
                         Next
                         ' iRow counts only the rows actually added. Skipped lines leave no gaps,

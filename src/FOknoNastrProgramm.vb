@@ -29,6 +29,7 @@ Public Class FOknoNastrProgramm
         On Error Resume Next
 
         Me.Check_IgnorDublicatNameFile.CheckState = CheckState.Checked
+        Me.Check_CreateReservFile.CheckState = CheckState.Checked
 
         Me.Check_SaveKoordinatiFOknoAutoRep.CheckState = CheckState.Checked
         Me.Check_ProverkaObnovlenia.CheckState = CheckState.Checked

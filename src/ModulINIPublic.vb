@@ -76,13 +76,14 @@ Module ModulINIPublic
 #End Region
 
     ''' <summary>
-    ''' Values are stored on one line each, so every CRLF becomes the marker "ETOINTER" and
+    ''' Values are stored on one line each, so every CRLF or bare LF becomes the marker "ETOINTER" and
     ''' UniGetINI turns it back. A stored value that already contains "ETOINTER" is read back with a
     ''' line break in its place.
     ''' </summary>
     Public Sub UniWriteINI(iniFileName As String, Section As String, ParamName As String, ParamVal As String)
         On Error Resume Next
         ParamVal = Replace(ParamVal, vbCrLf, "ETOINTER")
+        ParamVal = Replace(ParamVal, vbLf, "ETOINTER")
         Dim Result As Integer = WritePrivateProfileString(Section, ParamName, ParamVal, iniFileName)
     End Sub
 

@@ -9,9 +9,11 @@ Module ModulReplaceRegEx
     Public Function ReplaceText(ByRef EstZamena As Boolean, ByVal TextString As String, ByVal PoiskText As String, ByVal NewText As String, ByVal UseRegex As Boolean, ByVal SlovoCeloe As Boolean, ByVal UseRegistr As Boolean) As String
         On Error Resume Next
 
-        ' Empty text with an empty search counts as a replacement and yields NewText alone.
+        ' Empty text with an empty search counts as a replacement and yields NewText alone; an
+        ' empty search leaves any other text as it is.
         If TextString = "" And PoiskText = "" Then EstZamena = True : Return NewText
         If TextString = "" Then Return TextString
+        If PoiskText = "" Then Return TextString
 
         ' Special-character codes become the characters themselves before matching, so a search
         ' for the symbol finds it; the converted text is what gets written back.

@@ -14,6 +14,7 @@ Public Class TestSpiski
             SubPoiskDublikatovTablNameFile()
             Assert.Contains("file2.dwg", Otvet.Vse)
         End Using
+        Assert.Equal("1,2,3", Kolonka(o.Tablica, StolbecNomer))
         o.Tablica.Sort(o.Tablica.Columns(StolbecName), ComponentModel.ListSortDirection.Ascending)
         Assert.Equal("deep.dxf,file2.dwg,file10.dwg", Kolonka(o.Tablica, StolbecName))
         Assert.Equal("1,2,3", Kolonka(o.Tablica, StolbecNomer))
@@ -27,6 +28,19 @@ Public Class TestSpiski
         SohranitOchistitOtkryt(Spisok, o.Tablica, o.Button_SaveSpisokFile, o.Button_DeleteAll, o.Button_OpenSpisokFile)
         Assert.Equal("deep.dxf,file2.dwg,file10.dwg", Kolonka(o.Tablica, StolbecName))
         Assert.Equal(Faili(1), o.Tablica.Item(StolbecFullPut, 1).Value)
+        Assert.Equal(New Object() {False, True, False}, o.Tablica.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(StolbecStart).Value).ToArray())
+
+        ' A row pressed in the first column, then a file dropped from outside: the file is added and
+        ' no row moves or goes; then the pressed row is dragged onto the last row.
+        Dim Tochka = Function(Stroka As Integer) o.Tablica.GetCellDisplayRectangle(0, Stroka, False).Location + New Drawing.Size(5, 5)
+        Dim Vyzvat = Sub(Imia As String, Argument As EventArgs) GetType(Control).GetMethod(Imia, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(o.Tablica, {Argument})
+        Dim Brosit = Sub(Dannye As DataObject, Stroka As Integer) Vyzvat("OnDragDrop", New DragEventArgs(Dannye, 0, o.Tablica.PointToScreen(Tochka(Stroka)).X, o.Tablica.PointToScreen(Tochka(Stroka)).Y, DragDropEffects.Move, DragDropEffects.Move))
+        Vyzvat("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, Tochka(0).X, Tochka(0).Y, 0))
+        Brosit(New DataObject(DataFormats.FileDrop, SozdatFaili(Papka, "dropped.dxf")), 1)
+        Assert.Equal("deep.dxf,file2.dwg,file10.dwg,dropped.dxf", Kolonka(o.Tablica, StolbecName))
+        Brosit(New DataObject(o.Tablica.Rows(0)), 3)
+        Assert.Equal("file2.dwg,file10.dwg,dropped.dxf,deep.dxf", Kolonka(o.Tablica, StolbecName))
+        Assert.Equal("1,2,3,4", Kolonka(o.Tablica, StolbecNomer))
     End Sub
 
     <Fact>
@@ -70,13 +84,19 @@ Public Class TestSpiski
         End Using
         Assert.Equal("Work", o.MnuProfilCombo.Text)
         o.Check_RazmeriText.Checked = True
+        o.Tablica.Rows.Clear()
+        o.Tablica.Rows.Add("", "a.dwg", "a.dwg", True, "a")
         Using New Otvetchik("Work|OK", "Yes", "OK")
+            o.MnuProfilAdd.PerformClick()
+        End Using
+        Using New Otvetchik("Zeta|OK", "OK")
             o.MnuProfilAdd.PerformClick()
         End Using
         o.MnuProfilCombo.Text = "Start"
         Assert.False(o.Check_RazmeriText.Checked)
         o.MnuProfilCombo.Text = "Work"
         Assert.True(o.Check_RazmeriText.Checked)
+        Assert.IsType(Of Boolean)(o.Tablica.Item(StolbecStart, 0).Value)
 
         Using New Otvetchik("Yes", "OK")
             o.MnuProfilDelete.PerformClick()
@@ -84,6 +104,8 @@ Public Class TestSpiski
         Assert.Equal("Start", o.MnuProfilCombo.Text)
         Assert.DoesNotContain("Work", o.MnuProfilCombo.Items.Cast(Of Object).Select(Function(x) CStr(x)))
         Assert.DoesNotContain("Work", IO.File.ReadAllText(PutPapkaSaveOpenINI & "\ProfilList.ini"))
+        Assert.Contains("Zeta", IO.File.ReadAllText(PutPapkaSaveOpenINI & "\ProfilList.ini"))
+        Assert.Contains("Zeta", o.MnuProfilCombo.Items.Cast(Of Object).Select(Function(x) CStr(x)))
         Using Otvet As New Otvetchik("Yes", "OK")
             o.MnuProfilDelete.PerformClick()
             Assert.Contains(o.MSGNoDeleteProfil.Text, Otvet.Vse)
@@ -97,7 +119,9 @@ Public Class TestSpiski
         Dim n = Global.AutoReplaceCAD.My.MyProject.Forms.FOknoNastrProgramm
         o.MnuOption.PerformClick()
         n.Check_IgnorDublicatNameFile.Checked = False
+        n.Check_CreateReservFile.Checked = False
         n.Button_PoUmolsaniu.PerformClick()
+        Assert.True(n.Check_CreateReservFile.Checked)
         Using New Otvetchik("OK")
             n.Button_Save.PerformClick()
         End Using

@@ -64,12 +64,14 @@ Public Class TestTranslator
         Nastroit("DMRVTAB")
         Sobrat(5, "OK")
         Dim t = Okno.TranslatorTablica
-        Dim Bylo = String.Join(vbLf, t.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)))))
+        t.Item(5, 0).Value = "edited" & vbLf & "outside"
+        Dim Tablica = Function() String.Join(vbLf, t.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value))))).Replace(vbCr, "")
+        Dim Bylo = Tablica()
         Dim Fail = IO.Path.Combine(NovaiaPapka("ttor"), "list.ttor")
         Okno.TabViborImport.SelectedIndex = 1
         SohranitOchistitOtkryt(Fail, t, Okno.Button_SaveSpisokTranslatorFile, Okno.Button_UdalitALLTranslator, Okno.Button_OpenSpisokTranslatorFile)
         Okno.TabViborImport.SelectedIndex = 0
-        Assert.Equal(Bylo, String.Join(vbLf, t.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value))))))
+        Assert.Equal(Bylo, Tablica())
     End Sub
 
     <Fact>

@@ -31,7 +31,7 @@ Public Class TestZamena
     Public Sub ZamenaVOtkrytomChertezhe()
         Dim Put = Kopiia("otkryt.dxf")
         Otkryt(Put)
-        Nastroit("DMRVTA", "OLD|NEW")
+        Nastroit("DMRVTA", "OLD|NEW", "")
         Okno.Option_ActiveDoc.Checked = True
         Okno.Check_IgnorSloiZablokir.Checked = True
         Zamenit(3, 1, 1, 2, 2, 3)
