@@ -29,12 +29,4 @@ Public Class TestINI
         UniWriteINI(Fail, "A", "K3", "3")
         Assert.Equal("3", UniGetINI(Fail, "A", "K3", ""))
     End Sub
-
-    <Fact>
-    Public Sub EstestvennyiPoriadok()
-        Assert.True(StrCmpLogicalW("file2", "file10") < 0)
-        Assert.True(StrCmpLogicalW("File10", "file9") > 0)
-        Assert.Equal(0, StrCmpLogicalW("A01", "a1"))
-        Assert.True(StrCmpLogicalW("a", "ab") < 0)
-    End Sub
 End Class

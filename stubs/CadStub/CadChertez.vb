@@ -71,12 +71,6 @@ Public Class CadChertez
         End Get
     End Property
 
-    Public ReadOnly Property FullName As String
-        Get
-            Return If(Put, "")
-        End Get
-    End Property
-
     Public ReadOnly Property Application As Object
         Get
             Return New CadPrilozhenie
@@ -118,7 +112,6 @@ Public Class CadChertez
     End Sub
 
     Public Sub Close(Optional Sohranit As Boolean = False)
-        If Sohranit AndAlso Put <> "" Then Zapisat(Put)
         CadPrilozhenie.Dokumenty.Spisok.Remove(Me)
         If CadPrilozhenie.Aktivny Is Me Then CadPrilozhenie.Aktivny = CadPrilozhenie.Dokumenty.Spisok.LastOrDefault()
     End Sub

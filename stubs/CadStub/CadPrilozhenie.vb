@@ -123,7 +123,7 @@ Public Class CadUtilita
 End Class
 
 ''' <summary>
-''' A collection as the CAD's are: Count, Item by index or by name (no case), For Each. The loop
+''' A collection as the CAD's are: Count, Item by name (no case), For Each. The loop
 ''' runs over a copy, so an item may be deleted inside it.
 ''' </summary>
 Public Class CadSpisok
@@ -141,7 +141,6 @@ Public Class CadSpisok
     End Property
 
     Public Function Item(Kluch As Object) As Object
-        If Not TypeOf Kluch Is String Then Return Spisok(CInt(Kluch))
         For Each Element In Spisok
             If String.Equals(Element.Name, Kluch, StringComparison.OrdinalIgnoreCase) Then Return Element
         Next

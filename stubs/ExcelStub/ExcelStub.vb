@@ -36,7 +36,7 @@ Public Class ExcelWorkbooks
 
     ''' <summary>Reads the first sheet of an .xlsx file; a file that isn't one raises an error.</summary>
     Public Function Open(Filename As String) As ExcelWorkbook
-        Dim Book As New ExcelWorkbook With {.Path = Filename}
+        Dim Book As New ExcelWorkbook
         Dim Sheet = Book.Sheets(1)
         Dim Row As Integer = 0
         For Each Cells As IDictionary(Of String, Object) In MiniExcel.Query(Filename, useHeaderRow:=False, excelType:=ExcelType.XLSX)
@@ -59,7 +59,6 @@ End Class
 
 Public Class ExcelWorkbook
     Friend ReadOnly SheetList As New List(Of ExcelWorksheet) From {New ExcelWorksheet()}
-    Friend Path As String
 
     Public ReadOnly Property ActiveSheet As ExcelWorksheet
         Get
@@ -87,12 +86,10 @@ Public Class ExcelWorkbook
             Rows.Add(Row)
         Next
         MiniExcel.SaveAs(Filename, Rows, printHeader:=False, excelType:=ExcelType.XLSX, overwriteFile:=True)
-        Path = Filename
     End Sub
 
-    ''' <summary>Nothing stays open; SaveChanges:=True writes the book back to its own file.</summary>
+    ''' <summary>Nothing stays open.</summary>
     Public Sub Close(Optional SaveChanges As Boolean = False)
-        If SaveChanges Then SaveAs(If(Path, "Book1.xlsx"))
     End Sub
 
     Private Shared Function ColumnLetters(Column As Integer) As String
