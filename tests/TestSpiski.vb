@@ -34,7 +34,10 @@ Public Class TestSpiski
         ' no row moves or goes; then the pressed row is dragged onto the last row.
         Dim Tochka = Function(Stroka As Integer) o.Tablica.GetCellDisplayRectangle(0, Stroka, False).Location + New Drawing.Size(5, 5)
         Dim Vyzvat = Sub(Imia As String, Argument As EventArgs) GetType(Control).GetMethod(Imia, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(o.Tablica, {Argument})
-        Dim Brosit = Sub(Dannye As DataObject, Stroka As Integer) Vyzvat("OnDragDrop", New DragEventArgs(Dannye, 0, o.Tablica.PointToScreen(Tochka(Stroka)).X, o.Tablica.PointToScreen(Tochka(Stroka)).Y, DragDropEffects.Move, DragDropEffects.Move))
+        Dim Brosit = Sub(Dannye As DataObject, Stroka As Integer)
+                         Dim Ekran = o.Tablica.PointToScreen(Tochka(Stroka))
+                         Vyzvat("OnDragDrop", New DragEventArgs(Dannye, 0, Ekran.X, Ekran.Y, DragDropEffects.Move, DragDropEffects.Move))
+                     End Sub
         Vyzvat("OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, Tochka(0).X, Tochka(0).Y, 0))
         Brosit(New DataObject(DataFormats.FileDrop, SozdatFaili(Papka, "dropped.dxf")), 1)
         Assert.Equal("deep.dxf,file2.dwg,file10.dwg,dropped.dxf", Kolonka(o.Tablica, StolbecName))
@@ -102,10 +105,12 @@ Public Class TestSpiski
             o.MnuProfilDelete.PerformClick()
         End Using
         Assert.Equal("Start", o.MnuProfilCombo.Text)
-        Assert.DoesNotContain("Work", o.MnuProfilCombo.Items.Cast(Of Object).Select(Function(x) CStr(x)))
-        Assert.DoesNotContain("Work", IO.File.ReadAllText(PutPapkaSaveOpenINI & "\ProfilList.ini"))
-        Assert.Contains("Zeta", IO.File.ReadAllText(PutPapkaSaveOpenINI & "\ProfilList.ini"))
-        Assert.Contains("Zeta", o.MnuProfilCombo.Items.Cast(Of Object).Select(Function(x) CStr(x)))
+        Dim Profili = o.MnuProfilCombo.Items.Cast(Of Object).Select(Function(x) CStr(x)).ToList()
+        Dim ProfilList = IO.File.ReadAllText(PutPapkaSaveOpenINI & "\ProfilList.ini")
+        Assert.DoesNotContain("Work", Profili)
+        Assert.DoesNotContain("Work", ProfilList)
+        Assert.Contains("Zeta", Profili)
+        Assert.Contains("Zeta", ProfilList)
         Using Otvet As New Otvetchik("Yes", "OK")
             o.MnuProfilDelete.PerformClick()
             Assert.Contains(o.MSGNoDeleteProfil.Text, Otvet.Vse)
