@@ -97,9 +97,9 @@ Partial Public Class FOknoAutoRep
 
         Dim args As String() = Environment.GetCommandLineArgs
 
-        ' The window is shown and restored only when the first command-line element is exactly
-        ' "Show".
-        If args(0) = "Show" Then
+        ' The window is shown and restored only when the first argument after the program's path
+        ' is exactly "Show".
+        If args.Length > 1 AndAlso args(1) = "Show" Then
             Me.Show()
             Me.WindowState = FormWindowState.Normal
         End If

@@ -71,6 +71,8 @@ Module FOknoAutoRepModul
 
       Dim GR As Graphics = .FileProgress.CreateGraphics
       GR.DrawString(Text, DRAWFONT, Brushes.Blue, New PointF(.FileProgress.Width / 2 - GR.MeasureString(Text, SystemFonts.DefaultFont).Width / 2, .FileProgress.Height / 2 - GR.MeasureString(Text, SystemFonts.DefaultFont).Height / 2))
+      GR.Dispose()
+      DRAWFONT.Dispose()
     End With
   End Sub
   Public Sub AddProgressText(ByVal Progress As ProgressBar, ByVal Text As String)
@@ -82,6 +84,8 @@ Module FOknoAutoRepModul
     Dim Graphics As Graphics = Progress.CreateGraphics
 
     Graphics.DrawString(Text, Font, Brushes.Blue, New PointF(Progress.Width / 2 - Graphics.MeasureString(Text, SystemFonts.DefaultFont).Width / 2, Progress.Height / 2 - Graphics.MeasureString(Text, SystemFonts.DefaultFont).Height / 2))
+    Graphics.Dispose()
+    Font.Dispose()
 
   End Sub
 #Region "Выделение всех строчек или невыделение всех строчек"
@@ -153,7 +157,7 @@ Module FOknoAutoRepModul
       row_Dist_End = .TextTablica.CurrentCell.RowIndex
       If col_Dist = 0 Then
         col_Dist = 1
-        row_Dist_End = 1
+        col_Dist_End = 1
       End If
 
       ' Text copied from a spreadsheet ends with a newline, so the last element is empty. UBstroki

@@ -7,9 +7,9 @@ Module FOknoAutoRepModulINI
     Public FilePolniiPutLang As String
 
     ''' <summary>
-    ''' Writes every option, then each grid that has rows. Only keys up to the current row count are
-    ''' written, so numbered keys left over from a longer earlier list stay in the file but are
-    ''' never read back.
+    ''' Writes every option, then each grid's rows; an empty grid writes Count "0". Only keys up to
+    ''' the current row count are written, so numbered keys left over from a longer earlier list
+    ''' stay in the file but are never read back.
     ''' </summary>
     Public Sub SubSohranitINIFOknoAutoRep()
         ' With On Error Resume Next a failing write is skipped and the remaining keys are still
@@ -71,7 +71,8 @@ Module FOknoAutoRepModulINI
         End With
 
         With FOknoAutoRep.Tablica
-            ' A grid with no rows writes nothing, not even Count.
+            ' A grid with no rows writes only Count "0", so the rows of an earlier save are not
+            ' loaded back.
             If .RowCount > 0 Then
                 ' The section is spelled "FleList" on both sides. Renaming it on one side only
                 ' would lose the saved file list.
@@ -95,6 +96,8 @@ Module FOknoAutoRepModulINI
                     Next
                     UniWriteINI(PolniiPutIniFile, NameSekcii1, CStr(irow), StrokaZapis)
                 Next
+            Else
+                UniWriteINI(PolniiPutIniFile, "FleList", "Count", "0")
             End If
         End With
 
@@ -114,6 +117,8 @@ Module FOknoAutoRepModulINI
                     Next
                     UniWriteINI(PolniiPutIniFile, NameSekcii2, CStr(irow), StrokaZapis)
                 Next
+            Else
+                UniWriteINI(PolniiPutIniFile, "TextList", "Count", "0")
             End If
         End With
 
@@ -133,6 +138,8 @@ Module FOknoAutoRepModulINI
                     Next
                     UniWriteINI(PolniiPutIniFile, NameSekcii2, CStr(irow), StrokaZapis)
                 Next
+            Else
+                UniWriteINI(PolniiPutIniFile, "TranslatorList", "Count", "0")
             End If
         End With
     End Sub

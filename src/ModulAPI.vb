@@ -272,9 +272,9 @@ Module ModulAPI
             Select Case sSymbol
                 Case "\p"
                     ' Get the end of the command
-                    iEnd = InStr(1, s, ";", vbBinaryCompare)
-                    ' Correced string
-                    s = Mid$(s, iEnd + 1)
+                    iEnd = InStr(i + 2, s, ";", vbBinaryCompare)
+                    ' Cuts the code from its backslash up to its ';', keeping the text before it
+                    s = Left$(s, i - 1) & Mid$(s, iEnd + 1)
 
                 Case "\f", "\F", "\H", "\W", "\T", "\Q", "\A", "\C"
                     ' Get the end of the command
@@ -330,10 +330,10 @@ Module ModulAPI
                         Case "2082" : sSymbolFromCode = "SUBSCRIPT2"
                         Case "00B2" : sSymbolFromCode = "SQUARED"
                         Case "00B3" : sSymbolFromCode = "CUBED"
+                        Case Else : sSymbolFromCode = ChrW(CInt("&H" & sVal))
                     End Select
 
-                    ' For a code not in the list, sSymbolFromCode keeps the name from the previous
-                    ' match, or "" on the first one.
+                    ' A code not in the list becomes its own character, so "\U+0417" gives "З".
                     s = Replace(s, "\U+" & sVal, sSymbolFromCode)
 
                     ' Replace the "\~" (pointspace symbol) to the whitespace

@@ -31,9 +31,9 @@ Module ModulAPIUnicode
     Public Function UnicodeCopyFile(ByVal PutFailOriginal As String, ByVal PutFailNew As String) As Boolean 'функция Копирования
         On Error Resume Next
 
-        ' An existing target file is replaced.
+        ' An existing target file is replaced. False when the copy failed.
         System.IO.File.Copy(PutFailOriginal, PutFailNew, True)
-        Return True
+        Return Err.Number = 0
     End Function
     Public Function UnicodeMoveFile(ByVal PutFailOriginal As String, ByVal PutFailNew As String) As Boolean 'Перемещение файла
         On Error Resume Next
@@ -57,9 +57,10 @@ Module ModulAPIUnicode
     Public Function UnicodeSozdatFolder(ByVal PutFolder As String) As Boolean
         On Error Resume Next
 
-        ' Also creates missing parent folders and does nothing if the folder exists.
+        ' Also creates missing parent folders and does nothing if the folder exists. False when the
+        ' folder could not be made.
         System.IO.Directory.CreateDirectory(PutFolder)
-        Return True
+        Return Err.Number = 0
     End Function
     Public Function UnicodeDeleteFolder(ByVal PutFolder As String) As Boolean 'удаляет папку
         On Error Resume Next

@@ -9,12 +9,12 @@ Module ModulReplace
         With FOknoAutoRep
             If .Option_ViborDoc.Checked = True Then
                 If .Tablica.Rows.Count = 0 Then
-                    MsgBox(.MSGNotFileProcess.Text, MsgBoxStyle.SystemModal Or MsgBoxStyle.Question Or MsgBoxStyle.Critical, NamePrograma)
+                    MsgBox(.MSGNotFileProcess.Text, MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical, NamePrograma)
                     Exit Sub
                 End If
             End If
             If .TextTablica.Rows.Count = 0 Then
-                MsgBox(.MSGNotReplaceProcess.Text, MsgBoxStyle.SystemModal Or MsgBoxStyle.Question Or MsgBoxStyle.Critical, NamePrograma)
+                MsgBox(.MSGNotReplaceProcess.Text, MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical, NamePrograma)
                 Exit Sub
             End If
             If .Check_OdnoStrokText.Checked = False And .Check_MnogoStrokText.Checked = False And .Check_AtributiText.Checked = False And .Check_VnutriBlock.Checked = False And .Check_RazmeriText.Checked = False And

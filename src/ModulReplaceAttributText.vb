@@ -36,8 +36,9 @@ Module ModulReplaceAttributText
         oForm.TextProgress.Value = 0
         oForm.TextProgress.Visible = True
         For Each oEntity As Object In objSelectionSet
-            ' Checked once per block; True leaves before this block is changed.
-            If PrervatProverka() = True Then Exit Sub
+            ' Checked once per block; True leaves before this block is changed, and the progress bar
+            ' is still hidden below.
+            If PrervatProverka() = True Then Exit For
             Dim oNewEntity As Object = oEntity
 
             oForm.TextProgress.Value += 1
@@ -45,9 +46,10 @@ Module ModulReplaceAttributText
             If oForm.Check_NameBlock.Checked = True Then
                 ' EffectiveName gives the definition name even for dynamic block references.
                 Dim nameB As String = oNewEntity.EffectiveName
-                ' Both sides get a trailing comma, so the list "Door,Window" becomes
-                ' "Door,Window," and the name "window" matches "window," without regard to case.
-                If InStr(1, oForm.Text_NameBlock.Text + ",", nameB + ",", vbTextCompare) = 0 Then Continue For
+                ' Both sides get a comma before and after, so the list "Door,Window" becomes
+                ' ",Door,Window," and the name "window" matches ",window," without regard to case,
+                ' while "dow" does not.
+                If InStr(1, "," + oForm.Text_NameBlock.Text + ",", "," + nameB + ",", vbTextCompare) = 0 Then Continue For
             End If
 
             'создаем массивы

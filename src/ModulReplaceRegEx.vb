@@ -56,7 +56,7 @@ Module ModulReplaceRegEx
         UnformatListText.Clear()
         UnformatListNumText.Clear()
         ' Padding with spaces lets a word at the very start or end still match as " word "; the
-        ' padding is trimmed again after rebuilding.
+        ' two padding characters alone are cut off again after rebuilding.
         If SlovoCeloe = True And UseRegex = False Then
             TextString = String.Format(" {0} ", TextString)
             PoiskText = String.Format(" {0} ", PoiskText)
@@ -111,7 +111,7 @@ Module ModulReplaceRegEx
         AllTextString = String.Join("", ListText.ToArray)
         '////////////////connect new text with formatting symbols/////////////////
 
-        If SlovoCeloe = True And UseRegex = False Then AllTextString = Trim(AllTextString)
+        If SlovoCeloe = True And UseRegex = False Then AllTextString = Mid(AllTextString, 2, Len(AllTextString) - 2)
 
         If EstZamena = True Then Return AllTextString
         Return TextString
@@ -132,8 +132,12 @@ Module ModulReplaceRegEx
         ' Each step also removes the matched characters from both lists through RegExUnReplace, so
         ' the lists follow the shrinking text.
         UnFormattedText = RegExUnReplace("", "\\P|\n|\t", UnFormattedText)         'New paragraph|New line|tabulation
-        UnFormattedText = RegExUnReplace("$1", "\\(\\[ACcFfHLlOopQTW])|\\[ACcFfHLlOopQTW][^\\;]*;|\\[ACcFfHLlOopQTW]", UnFormattedText)  'Disable Paramrtr
-        UnFormattedText = RegExUnReplace("$1$2/$3", "([^\\])\\S([^;]*)[/#\^]([^;]*);", UnFormattedText)     'Disable Stack
+        ' \L, \l, \O and \o take no argument, so a ';' after them is text.
+        UnFormattedText = RegExUnReplace("$1", "\\(\\[ACcFfHLlOopQTW])|\\[ACcFfHpQTW][^\\;]*;|\\[ACcFfHLlOopQTW]", UnFormattedText)  'Disable Paramrtr
+        ' A stack "\Sa^b;" shows as "a/b": the separator becomes "/" in the text alone (same length),
+        ' then only "\S" and its ';' leave the text and the lists, so both stay aligned.
+        UnFormattedText = Regex.Replace(UnFormattedText, "(?<=[^\\]\\S[^;]*)[#\^](?=[^;]*;)", "/", RegOptions)
+        UnFormattedText = RegExUnReplace("", "(?<=[^\\])\\S(?=[^;]*[/#\^][^;]*;)|(?<=[^\\]\\S[^;]*[/#\^][^;]*);", UnFormattedText)     'Disable Stack
         UnFormattedText = RegExUnReplace("$1$2", "\\(\\S)|[\\](})|}", UnFormattedText)
         UnFormattedText = RegExUnReplace("$1", "[\\]({)|{", UnFormattedText)
         UnFormattedText = RegExUnReplace("\$1$2$3", "(\\[ACcFfHLlOoPpQSTW])|({)|(})", UnFormattedText)
@@ -201,10 +205,13 @@ Module ModulReplaceRegEx
             NK = M.Index
             NK0 = M.Length
             EstZamena = True
+            ' The replacement as this match gives it, with "$1" and the like substituted.
+            Dim Zamena As String = M.Result(Newstr)
+            NewStrLen = Zamena.Length
             If NewStrLen = NK0 Then
                 Dim j As Integer = 0
                 For I = NK To NK + NK0 - 1
-                    UnformatListText(I) = Newstr(j)
+                    UnformatListText(I) = Zamena(j)
                     j = j + 1
                 Next I
             End If
@@ -215,7 +222,7 @@ Module ModulReplaceRegEx
                 Dim j As Integer = 0
                 For I = NK To NK + NK0 - 1
                     If j < NewStrLen Then
-                        UnformatListText(I) = Newstr(j)
+                        UnformatListText(I) = Zamena(j)
                     Else
                         UnformatListText(I) = ""
                     End If
@@ -229,9 +236,9 @@ Module ModulReplaceRegEx
                 Dim j As Integer = 0
                 For I = NK To NK + NewStrLen - 1
                     If j < NK0 Then
-                        UnformatListText(I) = Newstr(j)
+                        UnformatListText(I) = Zamena(j)
                     Else
-                        UnformatListText(NK + NK0 - 1) = UnformatListText(NK + NK0 - 1) & Newstr(j)
+                        UnformatListText(NK + NK0 - 1) = UnformatListText(NK + NK0 - 1) & Zamena(j)
                     End If
                     j = j + 1
                 Next I

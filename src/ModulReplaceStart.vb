@@ -10,7 +10,8 @@ Module ModulReplaceStart
     Public OptionOdinStroka As Boolean
     ''' <summary>
     ''' Processes every row of the file grid in order. On Error Resume Next means a failed open,
-    ''' replace or save does not stop the loop, and the row is still marked done below.
+    ''' replace or save does not stop the loop; a row whose file did not open is skipped, and only a
+    ''' row whose drawing was saved is marked done below.
     ''' </summary>
     Public Sub SubReplaceStart(ByVal SaveAsVersia As Integer, ByVal SaveAsALL As String)
         On Error Resume Next
@@ -34,7 +35,7 @@ Module ModulReplaceStart
             FOknoAutoRep.FileProgress.Value = i + 1
             If PrervatProverka() Then Exit For
             ' Rows already marked in StolbecStart are skipped only when this option is set. Rows
-            ' are marked after saving, so a rerun continues with the rest.
+            ' are marked after a successful save, so a rerun continues with the rest.
             If n.Option_RunOnlyNoCheckFiles.Checked Then
                 If FOknoAutoRep.Tablica.Item(StolbecStart, i).Value = True Then
                     Continue For
@@ -48,8 +49,11 @@ Module ModulReplaceStart
             ' Lets the progress text repaint before the open call blocks the form.
             Application.DoEvents()
             Application.DoEvents()
-            AppCAD.Application.Documents.Open(PutFileTecyshii)
-            ' All replace routines work on ThisDrawing, so it must point at the file just opened.
+            ' All replace routines work on ThisDrawing, so it must point at the file just opened;
+            ' when the open fails, the row is skipped and no other drawing is saved under its path.
+            ThisDrawing = Nothing
+            ThisDrawing = AppCAD.Application.Documents.Open(PutFileTecyshii)
+            If ThisDrawing Is Nothing Then Continue For
             ThisDrawing = AppCAD.ActiveDocument
 
             Call SubViborReplace()
@@ -62,14 +66,17 @@ Module ModulReplaceStart
             ' original path, so SaveAs writes over the source.
             FileSoxr = FunctGetDocFullName(NameFile, PutFileTecyshii, SaveAsALL)
             AddProgressText("Save File ...")
+            Information.Err.Clear()
             ThisDrawing.Saveas(FileSoxr, SaveAsVersia)
+            Dim Sohranen As Boolean = (Information.Err.Number = 0)
 
             ' Without this option each drawing stays open in the CAD application.
             If n.Check_ClosePosleStart.Checked Then
                 AddProgressText("Close File ...")
                 ThisDrawing.Close(False)
             End If
-            FOknoAutoRep.Tablica.Item(StolbecStart, i).Value = True
+            ' A drawing that was not saved stays unmarked, so a rerun of unmarked files tries it again.
+            If Sohranen Then FOknoAutoRep.Tablica.Item(StolbecStart, i).Value = True
             If n.Check_LogFolder.Checked Then
                 SubSaveLogStroka(NameFileLog, i)
             End If

@@ -11,10 +11,11 @@ Module ModulReplaceVBlockText
 			If Left(CADBlock.name, 1) <> "*" Then
 				'Проверка имени блока
 				If Forma.Check_NameBlock.Checked Then
-					Dim BlockName As String = CADBlock.EffectiveName
-					' Substring test, ignoring case: the block passes if its name appears anywhere
-					' in the field, so "DOOR" also passes when the field holds "DOOR2".
-					If InStr(1, Forma.Text_NameBlock.Text, BlockName, CompareMethod.Text) = 0 Then Continue For
+					' A block definition has a Name and no EffectiveName.
+					Dim BlockName As String = CADBlock.Name
+					' A whole name of the comma list, ignoring case, so "DOOR" does not pass when the
+					' field holds "DOOR2".
+					If InStr(1, "," & Forma.Text_NameBlock.Text & ",", "," & BlockName & ",", CompareMethod.Text) = 0 Then Continue For
 				End If
 				SubVnutriBloka(CADBlock)
 			End If
@@ -36,8 +37,9 @@ Module ModulReplaceVBlockText
 		Forma.TextProgress.Visible = True
 		'Перебираем содержание блока
 		For Each CADEnt In objBlockVnutri
-			' Checked once per entity so a stop request takes effect inside a large block.
-			If PrervatProverka() Then Exit Sub
+			' Checked once per entity so a stop request takes effect inside a large block; the
+			' progress bar is still hidden below.
+			If PrervatProverka() Then Exit For
 			Forma.TextProgress.Value += 1
 			Select Case CADEnt.ObjectName
 				Case "AcDbText"

@@ -149,8 +149,9 @@ GoGetRunPoint:
         ItemObject = 0
         FormAuto.TranslatorTablica.Rows.Clear()
 
-        ' This re-dimension gives slots 0 to 10000 for one category. Entries from the previous
-        ' category are discarded, since SubAddTablica has already moved them to the grid.
+        ' This re-dimension gives slots 0 to 10000 for one category, grown by SubRasshiritSpisok
+        ' when a category has more. Entries from the previous category are discarded, since
+        ' SubAddTablica has already moved them to the grid.
         ReDim ListTranslatorTablica(10000)
         ItemObject = 0
         If FormAuto.Check_OdnoStrokText.Checked Then
@@ -281,6 +282,7 @@ GoGetRunPoint:
                 ListTranslatorTablica(ItemObject).PoiskTag = ""
                 ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                 ItemObject += 1
+                SubRasshiritSpisok()
             End If
         Next
 
@@ -353,6 +355,7 @@ GoGetRunPoint:
                 ListTranslatorTablica(ItemObject).PoiskTag = ""
                 ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                 ItemObject += 1
+                SubRasshiritSpisok()
             End If
         Next
 
@@ -428,6 +431,7 @@ GoGetRunPoint:
                 ListTranslatorTablica(ItemObject).PoiskTag = ""
                 ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                 ItemObject += 1
+                SubRasshiritSpisok()
             End If
         Next
 
@@ -500,6 +504,7 @@ GoGetRunPoint:
                 ListTranslatorTablica(ItemObject).PoiskTag = ""
                 ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                 ItemObject += 1
+                SubRasshiritSpisok()
             End If
         Next
 
@@ -593,6 +598,7 @@ GoGetRunPoint:
                         ListTranslatorTablica(ItemObject).PoiskTag = ""
                         ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                         ItemObject += 1
+                        SubRasshiritSpisok()
                     End If
 
                 Next
@@ -673,9 +679,10 @@ GoGetRunPoint:
             FormAuto.TranslatorProgress.Value += 1
 
             If FormAuto.Check_NameBlock.Checked Then
-                ' A comma is appended to both the list and the name so that "Door" in the list
-                ' "Door,Window" is found as "Door,". The comparison ignores case.
-                If InStr(1, FormAuto.Text_NameBlock.Text & ",", NamesBlocks & ",", CompareMethod.Text) = 0 Then Continue For
+                ' A comma is put before and after both the list and the name so that "Door" in the
+                ' list "Door,Window" is found as ",Door," and "MyDoor" is not. The comparison
+                ' ignores case.
+                If InStr(1, "," & FormAuto.Text_NameBlock.Text & ",", "," & NamesBlocks & ",", CompareMethod.Text) = 0 Then Continue For
             End If
 
             ' Empty attribute values are recorded here as well, unlike the other collectors and
@@ -700,6 +707,7 @@ GoGetRunPoint:
                     ListTranslatorTablica(ItemObject).PoiskTag = NAMEForTeg
                     ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                     ItemObject += 1
+                    SubRasshiritSpisok()
 
                 Next
             End If
@@ -723,6 +731,7 @@ GoGetRunPoint:
                     ListTranslatorTablica(ItemObject).PoiskTag = NAMEForTeg
                     ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                     ItemObject += 1
+                    SubRasshiritSpisok()
 
                 Next
             End If
@@ -757,10 +766,10 @@ GoGetRunPoint:
             If Left(NameBlock, 1) = "*" Then Continue For
 
             If FormAuto.Check_NameBlock.Checked Then
-                Dim tTemNameBlok As String = objBlokVnutri.EffectiveName
-                ' Unlike the attribute filter, this match has no comma delimiting, so the block
-                ' name only needs to occur somewhere in the list text.
-                If InStr(1, FormAuto.Text_NameBlock.Text, tTemNameBlok, CompareMethod.Text) = 0 Then Continue For
+                ' A block definition has a Name and no EffectiveName.
+                Dim tTemNameBlok As String = NameBlock
+                ' As in the attribute filter, the name must be a whole entry of the comma list.
+                If InStr(1, "," & FormAuto.Text_NameBlock.Text & ",", "," & tTemNameBlok & ",", CompareMethod.Text) = 0 Then Continue For
             End If
 
             Call SubGetVnutriBloka(objBlokVnutri, NameBlock)
@@ -807,6 +816,7 @@ GoGetRunPoint:
                         ListTranslatorTablica(ItemObject).PoiskTag = ""
                         ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                         ItemObject += 1
+                        SubRasshiritSpisok()
                     End If
                 End If
             End If
@@ -828,6 +838,7 @@ GoGetRunPoint:
                         ListTranslatorTablica(ItemObject).PoiskTag = ""
                         ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                         ItemObject += 1
+                        SubRasshiritSpisok()
                     End If
                 End If
             End If
@@ -853,6 +864,7 @@ GoGetRunPoint:
                         ListTranslatorTablica(ItemObject).PoiskTag = ""
                         ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                         ItemObject += 1
+                        SubRasshiritSpisok()
                     End If
                 End If
 
@@ -878,6 +890,7 @@ GoGetRunPoint:
                         ListTranslatorTablica(ItemObject).PoiskTag = ""
                         ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                         ItemObject += 1
+                        SubRasshiritSpisok()
                     End If
                 End If
             End If
@@ -914,6 +927,7 @@ GoGetRunPoint:
                                 ListTranslatorTablica(ItemObject).PoiskTag = ""
                                 ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                                 ItemObject += 1
+                                SubRasshiritSpisok()
                             End If
 
                         Next
@@ -955,6 +969,7 @@ GoGetRunPoint:
                                     ListTranslatorTablica(ItemObject).PoiskTag = NAMEForTeg
                                     ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                                     ItemObject += 1
+                                    SubRasshiritSpisok()
 
                                 End If
                             Next
@@ -981,6 +996,7 @@ GoGetRunPoint:
                                     ListTranslatorTablica(ItemObject).PoiskTag = NAMEForTeg
                                     ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                                     ItemObject += 1
+                                    SubRasshiritSpisok()
 
                                 End If
 
@@ -998,6 +1014,14 @@ GoGetRunPoint:
 
         FormAuto = Nothing
 
+    End Sub
+
+    ''' <summary>
+    ''' Doubles ListTranslatorTablica once ItemObject has passed its last slot, so a category with
+    ''' more texts than the 10001 slots it starts with loses none.
+    ''' </summary>
+    Private Sub SubRasshiritSpisok()
+        If ItemObject > UBound(ListTranslatorTablica) Then ReDim Preserve ListTranslatorTablica(2 * ItemObject)
     End Sub
 
     Private Sub SubAddTablica()
@@ -1084,10 +1108,11 @@ GoGetRunPoint:
         ' step.
         ResultTextString = UnReplace(vbCrLf, "\\P", ResultTextString)
 
-        ' Removes the \A, \C, \c, \F, \f, \H, \L, \l, \O, \o, \p, \Q, \T and \W codes together
-        ' with any argument up to the closing ";". This must run before the stacking step, so a
-        ' font argument such as "Arial|b0;" is not mistaken for stacked text.
-        ResultTextString = UnReplace("$1", "\\(\\[ACcFfHLlOopQTW])|\\[ACcFfHLlOopQTW][^\\;]*;|\\[ACcFfHLlOopQTW]", ResultTextString)
+        ' Removes the \A, \C, \c, \F, \f, \H, \L, \l, \O, \o, \p, \Q, \T and \W codes, the ones
+        ' with an argument together with it up to the closing ";"; \L, \l, \O and \o take none,
+        ' so a ";" after them is text. This must run before the stacking step, so a font argument
+        ' such as "Arial|b0;" is not mistaken for stacked text.
+        ResultTextString = UnReplace("$1", "\\(\\[ACcFfHLlOopQTW])|\\[ACcFfHpQTW][^\\;]*;|\\[ACcFfHLlOopQTW]", ResultTextString)
 
         ' Stacked text \Sa^b;, \Sa/b; or \Sa#b; becomes "a/b". The pattern needs one character
         ' before \S, and it keeps that character as $1.

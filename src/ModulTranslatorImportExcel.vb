@@ -24,6 +24,8 @@ Module ModulTranslatorImportExcel
 
         If Err.Number Then
             MsgBox("Error export", MsgBoxStyle.Critical, NamePrograma)
+            ' The spreadsheet program started above is ended here too.
+            static_xlsApp.Quit()
             Err.Clear()
             On Error GoTo 0
             static_xlsApp = Nothing
@@ -33,7 +35,8 @@ Module ModulTranslatorImportExcel
         Dim i As Integer = 2, j As Integer
         ' Row 1 is a header. This finds the first empty cell in column 2, e.g. data in rows 2 to 6
         ' gives i = 7 and five grid rows.
-        Do While static_xlsSheets.ActiveSheet.Cells(i, 2).Value IsNot Nothing
+        ' Counted on the first sheet, the one the rows are read from.
+        Do While static_xlsApp.Sheets(1).Cells(i, 2).Value IsNot Nothing
             i += 1
         Loop
 

@@ -77,6 +77,9 @@ Module ModulTranslatorSetStart
 
         Dim Obj
 
+        ' Each counter grows only when nothing failed since here, so a handle that is gone from
+        ' the drawing is not counted as an edit.
+        Err.Clear()
         ' Table rows carry a composite key in the handle column, resolved below.
         If PoiskObject <> "AcDbTable" Then Obj = ThisDrawing.HandleToObject(PoiskHandle)
 
@@ -84,26 +87,26 @@ Module ModulTranslatorSetStart
         'AcDbText
         If PoiskObject = "AcDbText" Then
             Obj.TextString = PoiskTEXT
-            TrCountDText += 1
+            If Err.Number = 0 Then TrCountDText += 1
         End If
 
         'AcDbMText
         If PoiskObject = "AcDbMText" Then
             Obj.TextString = PoiskTEXT
-            TrCountMText += 1
+            If Err.Number = 0 Then TrCountMText += 1
         End If
 
         'AcDbDimension
         If PoiskObject = "AcDbDimension" Then
             ' Dimensions get an override, which replaces the measured value that is shown.
             Obj.TextOverride = PoiskTEXT
-            TrCountDimText += 1
+            If Err.Number = 0 Then TrCountDimText += 1
         End If
 
         'AcDbMLeader
         If PoiskObject = "AcDbMLeader" Then
             Obj.TextString = PoiskTEXT
-            TrCountMLeader += 1
+            If Err.Number = 0 Then TrCountMLeader += 1
         End If
 
         'AcDbTable
@@ -124,13 +127,13 @@ Module ModulTranslatorSetStart
 
             Obj = ThisDrawing.HandleToObject(Handl)
             Obj.SetText(Row, Col, PoiskTEXT)
-            TrCountTableText += 1
+            If Err.Number = 0 Then TrCountTableText += 1
         End If
 
         'AcDbAttribut
         If PoiskObject = "AcDbAttribut" Then
             Obj.TextString = PoiskTEXT
-            TrCountAttributText += 1
+            If Err.Number = 0 Then TrCountAttributText += 1
         End If
 
         Form = Nothing

@@ -63,6 +63,9 @@ Module ModulViborFaili
         Dim filters As String() = Filter.Split("|"c)
         For Each fi In filters
 
+            ' Emptied first, so a search that fails adds nothing rather than the previous pattern's
+            ' files again.
+            files = {}
             If VlozeniiPapki Then
                 files = Directory.GetFiles(FLS, fi, SearchOption.AllDirectories)
             Else
@@ -82,8 +85,9 @@ Module ModulViborFaili
 
         For Each FilePath In File_names
             If File.Exists(FilePath) Then   ' Собираем файлы
-                ' Dropped files with any other extension are ignored.
-                If (Path.GetExtension(FilePath).ToString = ".dwg") Or (Path.GetExtension(FilePath).ToString = ".dxf") Then
+                ' The extension is compared in lower case, so "A.DWG" is taken too; files with any other
+                ' extension are ignored.
+                If (LCase(Path.GetExtension(FilePath)) = ".dwg") Or (LCase(Path.GetExtension(FilePath)) = ".dxf") Then
                     FOknoAutoRep.Tablica.Rows.Add("", Path.GetFileName(FilePath), FilePath, False, Path.GetFileNameWithoutExtension(FilePath))
                 End If
             Else
@@ -100,6 +104,7 @@ Module ModulViborFaili
                     Dim filters_massiv As String() = filters.Split("|"c)
                     For Each fi In filters_massiv
 
+                        files = {}
                         If VlozeniiPapki Then
                             files = Directory.GetFiles(Papka, fi, SearchOption.AllDirectories)
                         Else

@@ -15,11 +15,21 @@ Public Class TestPravila
     <InlineData("%%C50 %%D", "∅50", "D50", False, False, False, "D50 °")>
     <InlineData("\U+00B10.5", "±", "+/-", False, False, False, "+/-0.5")>
     <InlineData("text", "zz", "y", False, False, False, Nothing)>
+    <InlineData("a\S1^2; OLD", "OLD", "NEW", False, False, False, "a\S1^2; NEW")>
+    <InlineData("\LOLD; x\l", "OLD", "NEW", False, False, False, "\LNEW; x\l")>
+    <InlineData("A12 B3", "([A-Z])(\d+)", "$2$1", True, False, False, "12A 3B")>
     Public Sub ReplaceTextPravila(Tekst As String, Poisk As String, Zamena As String, Regex As Boolean, SlovoCeloe As Boolean, Registr As Boolean, Ozhidaetsia As String)
         Dim EstZamena As Boolean
         Dim Rezultat As String = ReplaceText(EstZamena, Tekst, Poisk, Zamena, Regex, SlovoCeloe, Registr)
         Assert.Equal(Ozhidaetsia IsNot Nothing, EstZamena)
         If EstZamena Then Assert.Equal(Ozhidaetsia, Rezultat)
+    End Sub
+
+    <Theory>
+    <InlineData("Intro \pxi-3,l3;Body", "Intro Body")>
+    <InlineData("{\U+0417}{\U+0430}", "За")>
+    Public Sub UnformatMtextPravila(Tekst As String, Ozhidaetsia As String)
+        Assert.Equal(Ozhidaetsia, UnformatMtext(Tekst))
     End Sub
 
     ''' <summary>Sets the replacement table and the first-row option the way a run does.</summary>

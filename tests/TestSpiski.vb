@@ -58,6 +58,11 @@ Public Class TestSpiski
         Assert.Equal("cat,red", Kolonka(t, 1))
         Assert.Equal("dog,blue", Kolonka(t, 2))
         Assert.Equal("1,2", Kolonka(t, 0))
+        ' Pasted in the number column of row 0, one row of data is written once, from column 1.
+        t.CurrentCell = t.Item(0, 0)
+        Clipboard.SetText("one" & vbTab & "two" & vbCrLf)
+        o.Button_AddExcel.PerformClick()
+        Assert.Equal("one,red", Kolonka(t, 1))
         Clipboard.SetText("no line break")
         Using Otvet As New Otvetchik("OK")
             o.Button_AddExcel.PerformClick()
@@ -69,7 +74,7 @@ Public Class TestSpiski
 
         Dim Fail As String = IO.Path.Combine(NovaiaPapka("trep"), "list.trep")
         SohranitOchistitOtkryt(Fail, t, o.Button_SaveSpisokTextFile, o.Button_UdalitALL, o.Button_OpenSpisokTextFile)
-        Assert.Equal("cat,red", Kolonka(t, 1))
+        Assert.Equal("one,red", Kolonka(t, 1))
         Assert.Equal(",TAG", Kolonka(t, 3))
         o.Check_AtributiText.Checked = False
     End Sub
@@ -116,6 +121,18 @@ Public Class TestSpiski
             Assert.Contains(o.MSGNoDeleteProfil.Text, Otvet.Vse)
         End Using
         Assert.Equal("Start", o.MnuProfilCombo.Text)
+
+        ' The three grids emptied and the options saved, as on close: no row comes back on load.
+        o.Tablica.Rows.Add("", "b.dwg", "b.dwg", False, "b")
+        o.TextTablica.Rows.Add("", "x", "y", "")
+        o.TranslatorTablica.Rows.Add("1", "AcDbText", "1A", "", "", "t")
+        SubSohranitINIFOknoAutoRep()
+        For Each Grid In {o.Tablica, o.TextTablica, o.TranslatorTablica}
+            Grid.Rows.Clear()
+        Next
+        SubSohranitINIFOknoAutoRep()
+        SubGetProfil("Start", False)
+        Assert.Equal(0, o.Tablica.Rows.Count + o.TextTablica.Rows.Count + o.TranslatorTablica.Rows.Count)
     End Sub
 
     <Fact>

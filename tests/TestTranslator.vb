@@ -33,6 +33,28 @@ Public Class TestTranslator
         Dim Otmena = Sobrat(1, "Cancel")
         Assert.Single(Otmena.Teksty)
         Assert.Equal(6, t.Rows.Count)
+
+        ' Each name of the block list is whole: Frame's text is taken, nothing of Stamp's.
+        Nastroit("DAB")
+        Okno.Check_NameBlock.Checked = True
+        Okno.Text_NameBlock.Text = "MyStamp,Frame"
+        Sobrat(5, "OK")
+        Assert.Equal("Frame", String.Join("|", t.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)).Where(Function(b) b <> "")))
+
+        ' More texts of one kind than the 10001 slots the list starts with: none is lost.
+        Dim Mnogo = IO.Path.Combine(NovaiaPapka("many"), "many.dxf")
+        IO.File.WriteAllText(Mnogo, "0" & vbLf & "SECTION" & vbLf & "2" & vbLf & "ENTITIES" & vbLf &
+            String.Concat(Enumerable.Range(1, 10002).Select(Function(i) "0" & vbLf & "TEXT" & vbLf & "5" & vbLf & Hex(i) & vbLf & "1" & vbLf & "t" & i & vbLf)) &
+            "0" & vbLf & "ENDSEC" & vbLf & "0" & vbLf & "EOF" & vbLf)
+        Otkryt(Mnogo)
+        Nastroit("D")
+        Sobrat(5, "OK")
+        Try
+            Assert.Equal(10002, t.Rows.Count)
+            Assert.Equal("t10002", t.Item(5, 10001).Value)
+        Finally
+            t.Rows.Clear()
+        End Try
     End Sub
 
     <Fact>
@@ -77,14 +99,14 @@ Public Class TestTranslator
     <Fact>
     Public Sub TekstBezKodovFormatirovania()
         Dim Put = IO.Path.Combine(NovaiaPapka("codes"), "codes.dxf")
-        Dim Teksty = {"{\fArial|b1;Bold} \H2.5x;big\Ptwo", "x\S1/2;", "a\S3^4;b", "\{braces\} and \\ slash", "\C1;red \Lunder\l \Q15;tilt"}
+        Dim Teksty = {"{\fArial|b1;Bold} \H2.5x;big\Ptwo", "x\S1/2;", "a\S3^4;b", "\{braces\} and \\ slash", "\C1;red \Lunder\l \Q15;tilt", "\Lunder; more\l"}
         IO.File.WriteAllText(Put, "0" & vbLf & "SECTION" & vbLf & "2" & vbLf & "ENTITIES" & vbLf &
             String.Concat(Teksty.Select(Function(s, i) "0" & vbLf & "MTEXT" & vbLf & "5" & vbLf & (301 + i) & vbLf & "8" & vbLf & "0" & vbLf & "1" & vbLf & s & vbLf)) &
             "0" & vbLf & "ENDSEC" & vbLf & "0" & vbLf & "EOF" & vbLf)
         Otkryt(Put)
         Nastroit("M")
         Sobrat(5, "OK")
-        Assert.Equal({"Bold big" & vbCrLf & "two", "x1/2", "a3/4b", "{braces} and \ slash", "red under tilt"},
+        Assert.Equal({"Bold big" & vbCrLf & "two", "x1/2", "a3/4b", "{braces} and \ slash", "red under tilt", "under; more"},
                      Okno.TranslatorTablica.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(5).Value)).ToArray())
     End Sub
 End Class

@@ -51,6 +51,15 @@ Public Class TestZamena
         Zamenit(2, 0, 0, 0, 0, 0)
         Est(IO.File.ReadAllText(Put), {"NEW on sheet", "NEW frame", "OLD text", "OLDER text, old", "OLD in block"}, {"NEW text"})
 
+        ' Each name of the block list is whole: neither Stamp nor Frame is in "MyStamp,OtherFrame".
+        Otkryt(Kopiia("otkryt.dxf"))
+        Nastroit("AB", "OLD|NEW")
+        Okno.Option_ActiveDoc.Checked = True
+        Okno.Check_NameBlock.Checked = True
+        Okno.Text_NameBlock.Text = "MyStamp,OtherFrame"
+        Zamenit(0, 0, 0, 0, 0, 0)
+        Est(IO.File.ReadAllText(Put), {"OLD name", "OLD const", "OLD frame", "OLD in block"}, {"NEW name", "NEW frame"})
+
         ' A table's cells are counted once each, the last row's too.
         Nastroit("T", "d|dd")
         Okno.Option_ActiveDoc.Checked = True
@@ -61,7 +70,7 @@ Public Class TestZamena
     <Fact>
     Public Sub ZamenaVSpiskeFailov()
         Dim Papka = NovaiaPapka("spisok")
-        Dim Faili = {Kopiia("a.dxf", Papka), Kopiia("b.dwg", Papka)}
+        Dim Faili = {Kopiia("a.dxf", Papka), Kopiia("b.dwg", Papka), IO.Path.Combine(Papka, "missing.dxf")}
         Otkryt(Kopiia("otkryt2.dxf"))
         Nastroit("DM", "OLD|NEW")
         With Okno
@@ -83,8 +92,18 @@ Public Class TestZamena
             Est(IO.File.ReadAllText(IO.Path.Combine(Papka, "out", Imia)), {"NEW text", "NEW locked", "NEW mtext locked"}, {"OLD text"})
         Next
         Est(IO.File.ReadAllText(Faili(0)), {"OLD text"}, {"NEW text"})
-        Assert.True(Okno.Tablica.Item(StolbecStart, 0).Value AndAlso Okno.Tablica.Item(StolbecStart, 1).Value)
+        ' The file that does not open is skipped: no other drawing is saved under its name.
+        Assert.False(IO.File.Exists(IO.Path.Combine(Papka, "out", "missing.dxf")))
+        Assert.Equal("True,True,False", Kolonka(Okno.Tablica, StolbecStart))
         Assert.Contains("b.dwg", IO.File.ReadAllText(IO.Directory.GetFiles(Papka, "*.log").Single()))
         Assert.Equal("otkryt2.dxf", CreateObject("AutoCAD.Application").ActiveDocument.Name)
+
+        ' A save that fails (the folder to save into is a file) leaves the rows unmarked.
+        Okno.Tablica.Item(StolbecStart, 0).Value = False
+        Okno.Tablica.Item(StolbecStart, 1).Value = False
+        Okno.Option_SaveVPapku.Checked = True
+        Okno.Text_PutPapkaSaveVPapku.Text = Faili(0)
+        Zamenit(4, 2, 0, 0, 0, 0)
+        Assert.Equal("False,False,False", Kolonka(Okno.Tablica, StolbecStart))
     End Sub
 End Class

@@ -90,9 +90,10 @@ Public Class CadObekt
         End Get
     End Property
 
-    ''' <summary>INSERT: its block's name (code 2); BLOCK: its own.</summary>
+    ''' <summary>INSERT: its block's name (code 2). A BLOCK definition has no such member, as in the CAD.</summary>
     Public ReadOnly Property EffectiveName As String
         Get
+            If Tip <> "INSERT" Then Throw New MissingMemberException("CadObekt", "EffectiveName")
             Return Znach(2)
         End Get
     End Property
