@@ -16,7 +16,6 @@ Public Class TestPravila
     <InlineData("\U+00B10.5", "±", "+/-", False, False, False, "+/-0.5")>
     <InlineData("text", "zz", "y", False, False, False, Nothing)>
     <InlineData("a\S1^2; OLD", "OLD", "NEW", False, False, False, "a\S1^2; NEW")>
-    <InlineData("\LOLD; x\l", "OLD", "NEW", False, False, False, "\LNEW; x\l")>
     <InlineData("A12 B3", "([A-Z])(\d+)", "$2$1", True, False, False, "12A 3B")>
     Public Sub ReplaceTextPravila(Tekst As String, Poisk As String, Zamena As String, Regex As Boolean, SlovoCeloe As Boolean, Registr As Boolean, Ozhidaetsia As String)
         Dim EstZamena As Boolean

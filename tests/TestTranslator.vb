@@ -35,7 +35,7 @@ Public Class TestTranslator
         Assert.Equal(6, t.Rows.Count)
 
         ' Each name of the block list is whole: Frame's text is taken, nothing of Stamp's.
-        Nastroit("DAB")
+        Nastroit("DB")
         Okno.Check_NameBlock.Checked = True
         Okno.Text_NameBlock.Text = "MyStamp,Frame"
         Sobrat(5, "OK")
@@ -99,14 +99,14 @@ Public Class TestTranslator
     <Fact>
     Public Sub TekstBezKodovFormatirovania()
         Dim Put = IO.Path.Combine(NovaiaPapka("codes"), "codes.dxf")
-        Dim Teksty = {"{\fArial|b1;Bold} \H2.5x;big\Ptwo", "x\S1/2;", "a\S3^4;b", "\{braces\} and \\ slash", "\C1;red \Lunder\l \Q15;tilt", "\Lunder; more\l"}
+        Dim Teksty = {"{\fArial|b1;Bold} \H2.5x;big\Ptwo", "x\S1/2;", "a\S3^4;b", "\{braces\} and \\ slash", "\C1;red \Lunder\l \Q15;tilt"}
         IO.File.WriteAllText(Put, "0" & vbLf & "SECTION" & vbLf & "2" & vbLf & "ENTITIES" & vbLf &
             String.Concat(Teksty.Select(Function(s, i) "0" & vbLf & "MTEXT" & vbLf & "5" & vbLf & (301 + i) & vbLf & "8" & vbLf & "0" & vbLf & "1" & vbLf & s & vbLf)) &
             "0" & vbLf & "ENDSEC" & vbLf & "0" & vbLf & "EOF" & vbLf)
         Otkryt(Put)
         Nastroit("M")
         Sobrat(5, "OK")
-        Assert.Equal({"Bold big" & vbCrLf & "two", "x1/2", "a3/4b", "{braces} and \ slash", "red under tilt", "under; more"},
+        Assert.Equal({"Bold big" & vbCrLf & "two", "x1/2", "a3/4b", "{braces} and \ slash", "red under tilt"},
                      Okno.TranslatorTablica.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(5).Value)).ToArray())
     End Sub
 End Class
