@@ -385,6 +385,14 @@ Module ModulAPI
         UnformatMtext = s
     End Function
 
+    ''' <summary>
+    ''' True when NameBlock is a whole entry of the comma list Spisok, without regard to case: both
+    ''' get a comma before and after, so "window" is found in "Door,Window" and "dow" is not.
+    ''' </summary>
+    Public Function ProverkaBlockVSpiske(ByVal Spisok As String, ByVal NameBlock As String) As Boolean
+        Return InStr(1, "," & Spisok & ",", "," & NameBlock & ",", CompareMethod.Text) > 0
+    End Function
+
     ' Проверка блока на спецсимволы
     Public Function ProverkaBlockCpecSimvol(ByVal ProvName As String) As Boolean
         On Error Resume Next

@@ -46,10 +46,7 @@ Module ModulReplaceAttributText
             If oForm.Check_NameBlock.Checked = True Then
                 ' EffectiveName gives the definition name even for dynamic block references.
                 Dim nameB As String = oNewEntity.EffectiveName
-                ' Both sides get a comma before and after, so the list "Door,Window" becomes
-                ' ",Door,Window," and the name "window" matches ",window," without regard to case,
-                ' while "dow" does not.
-                If InStr(1, "," + oForm.Text_NameBlock.Text + ",", "," + nameB + ",", vbTextCompare) = 0 Then Continue For
+                If Not ProverkaBlockVSpiske(oForm.Text_NameBlock.Text, nameB) Then Continue For
             End If
 
             'создаем массивы

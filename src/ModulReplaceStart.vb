@@ -54,7 +54,6 @@ Module ModulReplaceStart
             ThisDrawing = Nothing
             ThisDrawing = AppCAD.Application.Documents.Open(PutFileTecyshii)
             If ThisDrawing Is Nothing Then Continue For
-            ThisDrawing = AppCAD.ActiveDocument
 
             Call SubViborReplace()
             Sleep(500)

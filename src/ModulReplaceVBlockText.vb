@@ -12,10 +12,7 @@ Module ModulReplaceVBlockText
 				'Проверка имени блока
 				If Forma.Check_NameBlock.Checked Then
 					' A block definition has a Name and no EffectiveName.
-					Dim BlockName As String = CADBlock.Name
-					' A whole name of the comma list, ignoring case, so "DOOR" does not pass when the
-					' field holds "DOOR2".
-					If InStr(1, "," & Forma.Text_NameBlock.Text & ",", "," & BlockName & ",", CompareMethod.Text) = 0 Then Continue For
+					If Not ProverkaBlockVSpiske(Forma.Text_NameBlock.Text, CADBlock.Name) Then Continue For
 				End If
 				SubVnutriBloka(CADBlock)
 			End If

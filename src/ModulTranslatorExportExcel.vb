@@ -20,6 +20,8 @@ Module ModulTranslatorExportExcel
 
         If Err.Number Then
             MsgBox("Error export", MsgBoxStyle.Critical, NamePrograma)
+            ' The spreadsheet program started above is ended here too.
+            static_xlsApp.Quit()
             Err.Clear()
             static_xlsApp = Nothing
             Exit Sub

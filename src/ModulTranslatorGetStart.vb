@@ -679,10 +679,7 @@ GoGetRunPoint:
             FormAuto.TranslatorProgress.Value += 1
 
             If FormAuto.Check_NameBlock.Checked Then
-                ' A comma is put before and after both the list and the name so that "Door" in the
-                ' list "Door,Window" is found as ",Door," and "MyDoor" is not. The comparison
-                ' ignores case.
-                If InStr(1, "," & FormAuto.Text_NameBlock.Text & ",", "," & NamesBlocks & ",", CompareMethod.Text) = 0 Then Continue For
+                If Not ProverkaBlockVSpiske(FormAuto.Text_NameBlock.Text, NamesBlocks) Then Continue For
             End If
 
             ' Empty attribute values are recorded here as well, unlike the other collectors and
@@ -767,9 +764,7 @@ GoGetRunPoint:
 
             If FormAuto.Check_NameBlock.Checked Then
                 ' A block definition has a Name and no EffectiveName.
-                Dim tTemNameBlok As String = NameBlock
-                ' As in the attribute filter, the name must be a whole entry of the comma list.
-                If InStr(1, "," & FormAuto.Text_NameBlock.Text & ",", "," & tTemNameBlok & ",", CompareMethod.Text) = 0 Then Continue For
+                If Not ProverkaBlockVSpiske(FormAuto.Text_NameBlock.Text, NameBlock) Then Continue For
             End If
 
             Call SubGetVnutriBloka(objBlokVnutri, NameBlock)
