@@ -95,7 +95,9 @@ Module ModulReplaceStart
     Public Sub SubGetListTextTablica()
         On Error Resume Next
         Dim n As FOknoAutoRep = FOknoAutoRep
-        ' An empty table returns early and leaves the list from the previous run in place.
+        ' An empty table leaves one entry whose Count of -1 applies no row, not the previous run's list.
+        ReDim ListTextTablica(0)
+        ListTextTablica(0).Count = -1
         If n.TextTablica.Rows.Count = 0 Then Exit Sub
         Dim Count As Integer = n.TextTablica.RowCount - 1
         ReDim ListTextTablica(Count)

@@ -58,6 +58,10 @@ Public Class TestPravila
         Assert.Equal("Y", FunZamenitText("A", "AttributText", "T2", EstZamena))
         Assert.Equal("X", FunZamenitText("A", "MText", "", EstZamena))
         Assert.Equal(2, CountAttributText)
+
+        ' A cleared table keeps none of the rows before it.
+        Tablica(False)
+        Assert.Equal("A", FunZamenitText("A", "MText", "", EstZamena))
     End Sub
 
     <Fact>
