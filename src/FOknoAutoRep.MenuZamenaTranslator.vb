@@ -239,7 +239,7 @@ Partial Public Class FOknoAutoRep
 #End Region
 
 #Region "Выбор версии на которой будет запущена автоматизация"
-    Private Sub Click_VersiaCAD_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Combo_VersiaCAD.SelectedIndexChanged
+    Private Sub Combo_VersiaCAD_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Combo_VersiaCAD.SelectedIndexChanged
         On Error Resume Next
 
         If UserFormInitialize = False Then Exit Sub
@@ -440,14 +440,14 @@ Partial Public Class FOknoAutoRep
 
         ' With no rows, CurrentRow is Nothing and this line fails. On Error Resume Next skips it,
         ' and the check below sets -1 so the new row goes in at index 0.
-        Dim CurnetRow As Integer = TextTablica.CurrentRow.Index
+        Dim CurrentRow As Integer = TextTablica.CurrentRow.Index
 
         If TextTablica.Rows.Count = 0 Then
-            CurnetRow = -1
+            CurrentRow = -1
         End If
 
         ' The row is inserted below the current one, or at the top of an empty table.
-        TextTablica.Rows.Insert(CurnetRow + 1, 1)
+        TextTablica.Rows.Insert(CurrentRow + 1, 1)
         SubPereNumerovatStolbec(TextTablica, TextTablica.Columns("TextColumnNomer").Index)
 
     End Sub
@@ -493,11 +493,11 @@ Partial Public Class FOknoAutoRep
     Private Sub TextTablica_MouseDown(sender As Object, e As MouseEventArgs) Handles TextTablica.MouseDown
         On Error Resume Next
         'False if value is -1
-        Dim RowCliked As Integer = TextTablica.HitTest(e.X, e.Y).RowIndex
+        Dim RowClicked As Integer = TextTablica.HitTest(e.X, e.Y).RowIndex
 
         ' HitTest returns -1 over headers and empty space, so the context menu opens only over a
         ' data row.
-        If RowCliked = -1 Then
+        If RowClicked = -1 Then
             Exit Sub
         End If
         If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -520,13 +520,13 @@ Partial Public Class FOknoAutoRep
     Private Sub Menu_Add_Click(sender As Object, e As EventArgs) Handles Menu_Add.Click
         On Error Resume Next
 
-        Dim CurnetRow As Integer = TextTablica.CurrentRow.Index
+        Dim CurrentRow As Integer = TextTablica.CurrentRow.Index
 
         If TextTablica.Rows.Count = 0 Then
-            CurnetRow = -1
+            CurrentRow = -1
         End If
 
-        TextTablica.Rows.Insert(CurnetRow + 1, 1)
+        TextTablica.Rows.Insert(CurrentRow + 1, 1)
         SubPereNumerovatStolbec(TextTablica, TextTablica.Columns("TextColumnNomer").Index)
 
     End Sub

@@ -1,5 +1,5 @@
 Option Compare Text
-Module FOknoEditorPDFModulProfil
+Module FOknoAutoRepModulProfil
     ''' <summary>
     ''' Cleared while SubAddProfil changes MnuProfilCombo in code, and set back afterwards.
     ''' </summary>
@@ -11,27 +11,25 @@ Module FOknoEditorPDFModulProfil
         On Error Resume Next
         Dim PutFileINI As String = PutPapkaSaveOpenINI & "\ProfilList.ini"
         If UnicodeNaitiFail(PutFileINI) = False Then UnicodeSozdatFile(PutFileINI)
-        Dim NameSecton As String = "ProfilName"
-        UniWriteINI(PutFileINI, NameSecton, "MnuProfilCombo", FOknoAutoRep.MnuProfilCombo.Text)
+        Dim NameSekcii As String = "ProfilName"
+        UniWriteINI(PutFileINI, NameSekcii, "MnuProfilCombo", FOknoAutoRep.MnuProfilCombo.Text)
     End Sub
     Public Sub SubPoluchitINIProfilName()
         On Error Resume Next
         Dim PutFileINI As String = PutPapkaSaveOpenINI & "\ProfilList.ini"
-        Dim NameSecton As String = "ProfilName"
+        Dim NameSekcii As String = "ProfilName"
         ' Falls back to "Start" when no name has been stored.
-        FOknoAutoRep.MnuProfilCombo.Text = UniGetINI(PutFileINI, NameSecton, "MnuProfilCombo", "Start")
+        FOknoAutoRep.MnuProfilCombo.Text = UniGetINI(PutFileINI, NameSekcii, "MnuProfilCombo", "Start")
     End Sub
-    ' -this Profil - 
     Public Sub SubAddProfil()
         ' The name becomes a folder under "Profil", so the prompt repeats until the name has none
         ' of the characters Windows forbids in folder names.
         On Error Resume Next
         Dim NameProfil As String = ""
         Dim InNameProfil As String = ""
-        Dim FinishProfil As Boolean = False
-        Dim FOkno As FOknoAutoRep = FOknoAutoRep
-        NameProfil = FOkno.MnuProfilCombo.Text
-        With FOkno
+        Dim ProfilUzheEst As Boolean = False
+        NameProfil = FOknoAutoRep.MnuProfilCombo.Text
+        With FOknoAutoRep
             Do
 L0:
                 Do
@@ -47,22 +45,22 @@ L0:
                             If MsgBox(.MSGZamenitProfil.Text, MsgBoxStyle.YesNo + MsgBoxStyle.Information, NamePrograma) = MsgBoxResult.No Then GoTo L0
                             ' An existing name is not added again, but its folder is still
                             ' rewritten below.
-                            FinishProfil = True
+                            ProfilUzheEst = True
                         End If
                     Next
-                    Dim NotUsedProfilName() As String = {">", "<", "|", "?", "*", "/", "\", ":", Chr(34)}
-                    Dim NotUsed As Boolean = False
-                    For i As Integer = 0 To UBound(NotUsedProfilName)
-                        If InStr(1, InNameProfil, NotUsedProfilName(i), CompareMethod.Text) > 0 Then NotUsed = True
+                    Dim ZapreshennieSimvoli() As String = {">", "<", "|", "?", "*", "/", "\", ":", Chr(34)}
+                    Dim EstZapreshenniiSimvol As Boolean = False
+                    For i As Integer = 0 To UBound(ZapreshennieSimvoli)
+                        If InStr(1, InNameProfil, ZapreshennieSimvoli(i), CompareMethod.Text) > 0 Then EstZapreshenniiSimvol = True
                     Next
-                    If NotUsed = True Then
+                    If EstZapreshenniiSimvol = True Then
                         MsgBox("Error = > < | ? * / \ : " & Chr(34) & " ", MsgBoxStyle.Information, NamePrograma)
                     Else
                         Exit Do
                     End If
                 Loop
             Loop Until Len(InNameProfil) > 0
-            If FinishProfil = False Then
+            If ProfilUzheEst = False Then
                 MoznoIzmenitProfil = False
                 .MnuProfilCombo.Items.Add(InNameProfil)
                 .MnuProfilCombo.Text = InNameProfil
@@ -88,13 +86,10 @@ L0:
                 MsgBox(.MSGNoDeleteProfil.Text, MsgBoxStyle.Critical, NamePrograma)
                 Exit Sub
             End If
-            Dim NumberSelectProfil As Integer = 0
-            NumberSelectProfil = .MnuProfilCombo.SelectedIndex
-            .MnuProfilCombo.Items.RemoveAt(NumberSelectProfil)
+            .MnuProfilCombo.Items.RemoveAt(.MnuProfilCombo.SelectedIndex)
             ' The section is cleared before rewriting so that keys beyond the shorter list do not
             ' reload.
             SubDeleteSectionINI(PutFileINI, "ListNameProfil")
-            .MnuProfilCombo.SelectedIndex = 0
             .MnuProfilCombo.SelectedIndex = 0
             For i As Integer = 0 To .MnuProfilCombo.Items.Count - 1
                 SubSohranitSpisokProfilIni(CStr(i), .MnuProfilCombo.Items(i).ToString)

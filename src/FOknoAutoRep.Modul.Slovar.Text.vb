@@ -7,27 +7,26 @@ Module FOknoAutoRepModulSpisokText
         Dim PutFile As String = FunctionDialogOpenFailText()
         If PutFile = "" Then Exit Sub
         Dim DataList As System.Windows.Forms.DataGridView = FOknoAutoRep.TextTablica
-        Dim NameSecton As String = "List"
+        Dim NameSekcii As String = "List"
         Dim CountStroka As Integer
         Dim Stroka As Integer = 0
-        CountStroka = UniGetINI(PutFile, NameSecton, "Count", "0")
+        CountStroka = UniGetINI(PutFile, NameSekcii, "Count", "0")
         ' The grid is cleared only when Count is above zero, so an empty or foreign file keeps the
         ' current rows.
         If CountStroka > 0 Then
             DataList.Rows.Clear()
-            Stroka = 0
             For i As Integer = 0 To CountStroka - 1
-                Dim ListPut As String = UniGetINI(PutFile, NameSecton, CStr(i), "")
-                Dim Pusto As Integer = InStr(1, ListPut, ";:;", CompareMethod.Text)
+                Dim StrokaSpiska As String = UniGetINI(PutFile, NameSekcii, CStr(i), "")
+                Dim PozRazdelitel As Integer = InStr(1, StrokaSpiska, ";:;", CompareMethod.Text)
                 ' InStr gives 0 when ";:;" is absent, so such entries add no row. Stroka tracks
                 ' only the rows added.
-                If Pusto Then
+                If PozRazdelitel Then
                     DataList.Rows.Add()
-                    Dim Map As Object = Split(ListPut, ";:;")
+                    Dim MasZn As Object = Split(StrokaSpiska, ";:;")
                     For n As Integer = 0 To DataList.Columns.Count - 1
                         ' Extra fields are ignored and absent ones leave cells blank. For example,
                         ' "x;:;y;:;z" in a two-column grid fills columns 0 and 1 only.
-                        If n <= UBound(Map) Then DataList.Item(n, Stroka).Value = CStr(Map(n))
+                        If n <= UBound(MasZn) Then DataList.Item(n, Stroka).Value = CStr(MasZn(n))
                     Next
                     Stroka += 1
                 End If
@@ -47,12 +46,12 @@ Module FOknoAutoRepModulSpisokText
         If UnicodeNaitiFail(PutFile) = False Then UnicodeSozdatFile(PutFile)
         Dim DataList As System.Windows.Forms.DataGridView = FOknoAutoRep.TextTablica
         If DataList.RowCount > 0 Then
-            Dim NameSecton As String = "List"
+            Dim NameSekcii As String = "List"
             ' Old keys are removed so that a shorter list does not inherit rows from the previous
             ' save.
-            SubDeleteSectionINI(PutFile, NameSecton)
+            SubDeleteSectionINI(PutFile, NameSekcii)
             Dim CountStroka As Integer = DataList.RowCount
-            UniWriteINI(PutFile, NameSecton, "Count", CountStroka)
+            UniWriteINI(PutFile, NameSekcii, "Count", CountStroka)
             For i As Integer = 0 To CountStroka - 1
                 Dim NewStroka As String = ""
                 For n As Integer = 0 To DataList.Columns.Count - 1
@@ -64,7 +63,7 @@ Module FOknoAutoRepModulSpisokText
                         NewStroka = NewStroka & ";:;" & DataList.Item(n, i).Value
                     End If
                 Next
-                UniWriteINI(PutFile, NameSecton, CStr(i), NewStroka)
+                UniWriteINI(PutFile, NameSekcii, CStr(i), NewStroka)
             Next
         End If
         DataList = Nothing

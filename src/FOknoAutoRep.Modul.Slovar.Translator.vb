@@ -8,28 +8,27 @@ Module FOknoAutoRepModulSpisokTranslator
         Dim PutFile As String = FunctionDialogOpenFailTranslator()
         If PutFile = "" Then Exit Sub
         Dim DataList As System.Windows.Forms.DataGridView = FOknoAutoRep.TranslatorTablica
-        Dim NameSecton As String = "List"
+        Dim NameSekcii As String = "List"
         Dim CountStroka As Integer
         Dim Stroka As Integer = 0
-        CountStroka = UniGetINI(PutFile, NameSecton, "Count", "0")
+        CountStroka = UniGetINI(PutFile, NameSekcii, "Count", "0")
         ' A missing or zero Count leaves the grid as it was. Rows are cleared only when at least
         ' one entry is expected.
         If CountStroka > 0 Then
             DataList.Rows.Clear()
-            Stroka = 0
             For i As Integer = 0 To CountStroka - 1
-                Dim ListPut As String = UniGetINI(PutFile, NameSecton, CStr(i), "")
-                Dim Pusto As Integer = InStr(1, ListPut, ";:;", CompareMethod.Text)
+                Dim StrokaSpiska As String = UniGetINI(PutFile, NameSekcii, CStr(i), "")
+                Dim PozRazdelitel As Integer = InStr(1, StrokaSpiska, ";:;", CompareMethod.Text)
                 ' Entries without ";:;" are skipped. Stroka counts only the rows actually added,
                 ' so skipped keys leave no gaps in the grid.
-                If Pusto Then
+                If PozRazdelitel Then
                     DataList.Rows.Add()
-                    Dim Map As Object = FunctRazbitStrokuTranslator(ListPut)
+                    Dim MasZn As Object = FunctRazbitStrokuTranslator(StrokaSpiska)
                     For n As Integer = 0 To DataList.Columns.Count - 1
                         ' Fields beyond the grid's columns are dropped, and missing trailing
                         ' fields leave cells empty. For example, "a;:;b" in a three-column grid
                         ' fills columns 0 and 1 only.
-                        If n <= UBound(Map) Then DataList.Item(n, Stroka).Value = CStr(Map(n))
+                        If n <= UBound(MasZn) Then DataList.Item(n, Stroka).Value = CStr(MasZn(n))
                     Next
                     Stroka += 1
                 End If
@@ -51,12 +50,12 @@ Module FOknoAutoRepModulSpisokTranslator
         ' With an empty grid the file is only created if absent, and the success message still
         ' appears.
         If DataList.RowCount > 0 Then
-            Dim NameSecton As String = "List"
+            Dim NameSekcii As String = "List"
             ' Clearing the section first keeps keys from an older, longer list from surviving past
             ' the new Count.
-            SubDeleteSectionINI(PutFile, NameSecton)
+            SubDeleteSectionINI(PutFile, NameSekcii)
             Dim CountStroka As Integer = DataList.RowCount
-            UniWriteINI(PutFile, NameSecton, "Count", CountStroka)
+            UniWriteINI(PutFile, NameSekcii, "Count", CountStroka)
             For i As Integer = 0 To CountStroka - 1
                 Dim NewStroka As String = ""
                 For n As Integer = 0 To DataList.Columns.Count - 1
@@ -66,7 +65,7 @@ Module FOknoAutoRepModulSpisokTranslator
                         NewStroka = NewStroka & ";:;" & DataList.Item(n, i).Value
                     End If
                 Next
-                UniWriteINI(PutFile, NameSecton, CStr(i), NewStroka)
+                UniWriteINI(PutFile, NameSekcii, CStr(i), NewStroka)
             Next
         End If
         DataList = Nothing
@@ -77,9 +76,9 @@ Module FOknoAutoRepModulSpisokTranslator
     ''' "handle;:;row;:;column" holds the separator itself, so its three parts are joined again.
     ''' </summary>
     Public Function FunctRazbitStrokuTranslator(ByVal Stroka As String) As Object
-        Dim Map As Object = Split(Stroka, ";:;")
-        If UBound(Map) = 7 Then Map = New String() {Map(0), Map(1), Map(2) & ";:;" & Map(3) & ";:;" & Map(4), Map(5), Map(6), Map(7)}
-        Return Map
+        Dim MasZn As Object = Split(Stroka, ";:;")
+        If UBound(MasZn) = 7 Then MasZn = New String() {MasZn(0), MasZn(1), MasZn(2) & ";:;" & MasZn(3) & ";:;" & MasZn(4), MasZn(5), MasZn(6), MasZn(7)}
+        Return MasZn
     End Function
     ''' <summary>
     ''' Returns "" on cancel, which callers treat as "do nothing".

@@ -8,27 +8,26 @@ Module FOknoAutoRepModulSpisokFile
         Dim PutFile As String = FunctionDialogOpenFail()
         If PutFile = "" Then Exit Sub
         Dim DataList As System.Windows.Forms.DataGridView = FOknoAutoRep.Tablica
-        Dim NameSecton As String = "List"
+        Dim NameSekcii As String = "List"
         Dim CountStroka As Integer
         Dim Stroka As Integer = 0
-        CountStroka = UniGetINI(PutFile, NameSecton, "Count", "0")
+        CountStroka = UniGetINI(PutFile, NameSekcii, "Count", "0")
         ' A zero or missing Count keeps the existing rows; clearing happens only when entries are
         ' expected.
         If CountStroka > 0 Then
             DataList.Rows.Clear()
-            Stroka = 0
             For i As Integer = 0 To CountStroka - 1
-                Dim ListPut As String = UniGetINI(PutFile, NameSecton, CStr(i), "")
-                Dim Pusto As Integer = InStr(1, ListPut, ";:;", CompareMethod.Text)
+                Dim StrokaSpiska As String = UniGetINI(PutFile, NameSekcii, CStr(i), "")
+                Dim PozRazdelitel As Integer = InStr(1, StrokaSpiska, ";:;", CompareMethod.Text)
                 ' Entries lacking ";:;" are skipped without leaving an empty row, because Stroka
                 ' advances only on add.
-                If Pusto Then
+                If PozRazdelitel Then
                     DataList.Rows.Add()
-                    Dim Map As Object = Split(ListPut, ";:;")
+                    Dim MasZn As Object = Split(StrokaSpiska, ";:;")
                     For n As Integer = 0 To DataList.Columns.Count - 1
                         ' Only as many fields as the grid has columns are used. For example,
                         ' "p;:;q" in a three-column grid leaves the third cell empty.
-                        If n <= UBound(Map) Then DataList.Item(n, Stroka).Value = If(n = StolbecStart, CObj(CBool(Map(n))), CStr(Map(n)))
+                        If n <= UBound(MasZn) Then DataList.Item(n, Stroka).Value = If(n = StolbecStart, CObj(CBool(MasZn(n))), CStr(MasZn(n)))
                     Next
                     Stroka += 1
                 End If
@@ -48,11 +47,11 @@ Module FOknoAutoRepModulSpisokFile
         Dim DataList As System.Windows.Forms.DataGridView = FOknoAutoRep.Tablica
         ' An empty grid writes nothing into the file, yet the success message is still shown.
         If DataList.RowCount > 0 Then
-            Dim NameSecton As String = "List"
+            Dim NameSekcii As String = "List"
             ' Removing the section first means no stale numbered keys remain beyond the new Count.
-            SubDeleteSectionINI(PutFile, NameSecton)
+            SubDeleteSectionINI(PutFile, NameSekcii)
             Dim CountStroka As Integer = DataList.RowCount
-            UniWriteINI(PutFile, NameSecton, "Count", CountStroka)
+            UniWriteINI(PutFile, NameSekcii, "Count", CountStroka)
             For i As Integer = 0 To CountStroka - 1
                 Dim NewStroka As String = ""
                 For n As Integer = 0 To DataList.Columns.Count - 1
@@ -62,7 +61,7 @@ Module FOknoAutoRepModulSpisokFile
                         NewStroka = NewStroka & ";:;" & DataList.Item(n, i).Value
                     End If
                 Next
-                UniWriteINI(PutFile, NameSecton, CStr(i), NewStroka)
+                UniWriteINI(PutFile, NameSekcii, CStr(i), NewStroka)
             Next
         End If
         DataList = Nothing

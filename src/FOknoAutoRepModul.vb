@@ -16,17 +16,17 @@ Module FOknoAutoRepModul
   ''' </summary>
   Public Sub SubPoiskDublikatovTablNameFile()
     On Error Resume Next
-    Dim DistansiaSovpala As Boolean = False
-    Dim s As String = ""
+    Dim NaidenDublikat As Boolean = False
+    Dim ImenaDublikatov As String = ""
 
 
     With FOknoAutoRep
       For i = 0 To .Tablica.Rows.Count - 1
         For j = .Tablica.Rows.Count - 1 To i + 1 Step -1
           If .Tablica.Item(StolbecFullPut, i).Value = .Tablica.Item(StolbecFullPut, j).Value Then
-            s = s & .Tablica.Item(StolbecName, j).Value & vbNewLine & vbNewLine
+            ImenaDublikatov = ImenaDublikatov & .Tablica.Item(StolbecName, j).Value & vbNewLine & vbNewLine
             FOknoAutoRep.Tablica.Rows.RemoveAt(j)
-            DistansiaSovpala = True
+            NaidenDublikat = True
           End If
         Next j
       Next i
@@ -34,8 +34,8 @@ Module FOknoAutoRepModul
       SubPereNumerovatStolbec(.Tablica, StolbecNomer)
       SubVidelitStroku(FOknoAutoRep.Tablica, .Tablica.Rows.Count - 1)
 
-      If DistansiaSovpala Then
-        MsgBox(FOknoAutoRep.MSGIsklucheniCopyFile.Text & vbNewLine & vbNewLine & s, MsgBoxStyle.Information, NamePrograma)
+      If NaidenDublikat Then
+        MsgBox(FOknoAutoRep.MSGIsklucheniCopyFile.Text & vbNewLine & vbNewLine & ImenaDublikatov, MsgBoxStyle.Information, NamePrograma)
       End If
     End With
 
@@ -65,9 +65,7 @@ Module FOknoAutoRepModul
 
       .FileProgress.Refresh()
 
-      Dim DRAWFONTNAME = SystemFonts.DefaultFont.Name
-      Dim DRAWFONTSIZE = 8
-      Dim DRAWFONT = New Font(DRAWFONTNAME, DRAWFONTSIZE, FontStyle.Bold)
+      Dim DRAWFONT = New Font(SystemFonts.DefaultFont.Name, 8, FontStyle.Bold)
 
       Dim GR As Graphics = .FileProgress.CreateGraphics
       GR.DrawString(Text, DRAWFONT, Brushes.Blue, New PointF(.FileProgress.Width / 2 - GR.MeasureString(Text, SystemFonts.DefaultFont).Width / 2, .FileProgress.Height / 2 - GR.MeasureString(Text, SystemFonts.DefaultFont).Height / 2))

@@ -76,11 +76,11 @@ Module FOknoAutoRepModulINI
             If .RowCount > 0 Then
                 ' The section is spelled "FleList" on both sides. Renaming it on one side only
                 ' would lose the saved file list.
-                Dim NameSekcii1 As String = "FleList"
+                Dim NameSekciiFaili As String = "FleList"
                 Dim CountStroki As Integer = .RowCount
                 ' Count tells the load side how many numbered keys to read. Rows are keyed "0" to
                 ' Count-1.
-                UniWriteINI(PolniiPutIniFile, NameSekcii1, "Count", CStr(CountStroki))
+                UniWriteINI(PolniiPutIniFile, NameSekciiFaili, "Count", CStr(CountStroki))
                 For irow As Integer = 0 To CountStroki - 1
                     Dim StrokaZapis As String = ""
                     For icolumn As Integer = 0 To .Columns.Count - 1
@@ -94,7 +94,7 @@ Module FOknoAutoRepModulINI
                             StrokaZapis = StrokaZapis & ";:;" & .Item(icolumn, irow).Value
                         End If
                     Next
-                    UniWriteINI(PolniiPutIniFile, NameSekcii1, CStr(irow), StrokaZapis)
+                    UniWriteINI(PolniiPutIniFile, NameSekciiFaili, CStr(irow), StrokaZapis)
                 Next
             Else
                 UniWriteINI(PolniiPutIniFile, "FleList", "Count", "0")
@@ -103,9 +103,9 @@ Module FOknoAutoRepModulINI
 
         With FOknoAutoRep.TextTablica
             If .RowCount > 0 Then
-                Dim NameSekcii2 As String = "TextList"
+                Dim NameSekciiText As String = "TextList"
                 Dim CountStroki As Integer = .RowCount
-                UniWriteINI(PolniiPutIniFile, NameSekcii2, "Count", CStr(CountStroki))
+                UniWriteINI(PolniiPutIniFile, NameSekciiText, "Count", CStr(CountStroki))
                 For irow As Integer = 0 To CountStroki - 1
                     Dim StrokaZapis As String = ""
                     For icolumn As Integer = 0 To .Columns.Count - 1
@@ -115,7 +115,7 @@ Module FOknoAutoRepModulINI
                             StrokaZapis = StrokaZapis & ";:;" & .Item(icolumn, irow).Value
                         End If
                     Next
-                    UniWriteINI(PolniiPutIniFile, NameSekcii2, CStr(irow), StrokaZapis)
+                    UniWriteINI(PolniiPutIniFile, NameSekciiText, CStr(irow), StrokaZapis)
                 Next
             Else
                 UniWriteINI(PolniiPutIniFile, "TextList", "Count", "0")
@@ -124,9 +124,9 @@ Module FOknoAutoRepModulINI
 
         With FOknoAutoRep.TranslatorTablica
             If .RowCount > 0 Then
-                Dim NameSekcii2 As String = "TranslatorList"
+                Dim NameSekciiTranslator As String = "TranslatorList"
                 Dim CountStroki As Integer = .RowCount
-                UniWriteINI(PolniiPutIniFile, NameSekcii2, "Count", CStr(CountStroki))
+                UniWriteINI(PolniiPutIniFile, NameSekciiTranslator, "Count", CStr(CountStroki))
                 For irow As Integer = 0 To CountStroki - 1
                     Dim StrokaZapis As String = ""
                     For icolumn As Integer = 0 To .Columns.Count - 1
@@ -136,7 +136,7 @@ Module FOknoAutoRepModulINI
                             StrokaZapis = StrokaZapis & ";:;" & .Item(icolumn, irow).Value
                         End If
                     Next
-                    UniWriteINI(PolniiPutIniFile, NameSekcii2, CStr(irow), StrokaZapis)
+                    UniWriteINI(PolniiPutIniFile, NameSekciiTranslator, CStr(irow), StrokaZapis)
                 Next
             Else
                 UniWriteINI(PolniiPutIniFile, "TranslatorList", "Count", "0")
@@ -206,14 +206,13 @@ Module FOknoAutoRepModulINI
             ' The grid is emptied before reading, so it ends up empty when the file or section is
             ' missing.
             .Rows.Clear()
-            Dim NameSekcii1 As String = "FleList"
+            Dim NameSekciiFaili As String = "FleList"
             Dim iRow = 0
             ' A missing or non-numeric Count leaves CountStroki at 0, and no rows are loaded.
-            Dim CountStroki As Integer = CType(UniGetINI(PolniiPutIniFile, NameSekcii1, "Count", "0"), Integer)
+            Dim CountStroki As Integer = CType(UniGetINI(PolniiPutIniFile, NameSekciiFaili, "Count", "0"), Integer)
             If CountStroki > 0 Then
-                iRow = 0
-                For Str As Integer = 0 To CountStroki - 1
-                    Dim StrokaPeredachi As String = UniGetINI(PolniiPutIniFile, NameSekcii1, CStr(Str), "")
+                For i As Integer = 0 To CountStroki - 1
+                    Dim StrokaPeredachi As String = UniGetINI(PolniiPutIniFile, NameSekciiFaili, CStr(i), "")
                     ' A line without ";:;" is skipped, including a missing key that comes back as
                     ' the "" default. A grid with only one column would save lines without a
                     ' separator, so its rows would never come back.
@@ -238,13 +237,12 @@ Module FOknoAutoRepModulINI
 
         With FOknoAutoRep.TextTablica
             .Rows.Clear()
-            Dim NameSekcii2 As String = "TextList"
+            Dim NameSekciiText As String = "TextList"
             Dim iRow = 0
-            Dim CountStroki As Integer = CType(UniGetINI(PolniiPutIniFile, NameSekcii2, "Count", "0"), Integer)
+            Dim CountStroki As Integer = CType(UniGetINI(PolniiPutIniFile, NameSekciiText, "Count", "0"), Integer)
             If CountStroki > 0 Then
-                iRow = 0
-                For Str As Integer = 0 To CountStroki - 1
-                    Dim StrokaPeredachi As String = UniGetINI(PolniiPutIniFile, NameSekcii2, CStr(Str), "")
+                For i As Integer = 0 To CountStroki - 1
+                    Dim StrokaPeredachi As String = UniGetINI(PolniiPutIniFile, NameSekciiText, CStr(i), "")
                     If InStr(1, StrokaPeredachi, ";:;") <> 0 Then
                         .Rows.Add()
                         Dim MasZn
@@ -262,13 +260,12 @@ Module FOknoAutoRepModulINI
 
         With FOknoAutoRep.TranslatorTablica
             .Rows.Clear()
-            Dim NameSekcii2 As String = "TranslatorList"
+            Dim NameSekciiTranslator As String = "TranslatorList"
             Dim iRow = 0
-            Dim CountStroki As Integer = CType(UniGetINI(PolniiPutIniFile, NameSekcii2, "Count", "0"), Integer)
+            Dim CountStroki As Integer = CType(UniGetINI(PolniiPutIniFile, NameSekciiTranslator, "Count", "0"), Integer)
             If CountStroki > 0 Then
-                iRow = 0
-                For Str As Integer = 0 To CountStroki - 1
-                    Dim StrokaPeredachi As String = UniGetINI(PolniiPutIniFile, NameSekcii2, CStr(Str), "")
+                For i As Integer = 0 To CountStroki - 1
+                    Dim StrokaPeredachi As String = UniGetINI(PolniiPutIniFile, NameSekciiTranslator, CStr(i), "")
                     If InStr(1, StrokaPeredachi, ";:;") <> 0 Then
                         .Rows.Add()
                         Dim MasZn
@@ -289,10 +286,10 @@ Module FOknoAutoRepModulINI
     ''' Stores the chosen interface language in section Lang, key Lang. FilePolniiPutLang must
     ''' already hold the full file path; nothing in this module sets it.
     ''' </summary>
-    Public Sub SubIzmenitLang(ByVal ActivLang As String)
+    Public Sub SubIzmenitLang(ByVal NewLang As String)
         On Error Resume Next
         If UnicodeNaitiFail(FilePolniiPutLang) = False Then UnicodeSozdatFile(FilePolniiPutLang)
-        UniWriteINI(FilePolniiPutLang, "Lang", "Lang", ActivLang)
+        UniWriteINI(FilePolniiPutLang, "Lang", "Lang", NewLang)
     End Sub
 
 End Module

@@ -3,7 +3,7 @@ Public Class FOknoNastrProgramm
     ''' Centers the dialog over its owner. CInt rounds the half-size offsets: an owner 800 wide and
     ''' a dialog 300 wide put the dialog 250 to the right of the owner's left edge.
     ''' </summary>
-    Private Sub FOknoAutoPrint_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FOknoNastrProgramm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next
         If Me.Owner IsNot Nothing Then Me.Location = New Point(CInt((Me.Owner.Location.X + (Me.Owner.Width / 2)) - (Me.Width / 2)), CInt((Me.Owner.Location.Y + (Me.Owner.Height / 2)) - (Me.Height / 2)))
     End Sub
@@ -11,7 +11,7 @@ Public Class FOknoNastrProgramm
     ''' A user close only hides the form, so the default instance keeps its check states for the INI
     ''' module. The owner is re-enabled on every close.
     ''' </summary>
-    Private Sub FOknoAutoPrint_FormClosing(ByVal Sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FOknoNastrProgramm_FormClosing(ByVal Sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
         If Me.Owner IsNot Nothing Then Me.Owner.Enabled = True
         If e.CloseReason = CloseReason.UserClosing Then

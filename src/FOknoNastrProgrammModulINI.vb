@@ -7,15 +7,15 @@ Module FOknoNastrProgrammModulINI
         On Error Resume Next
 
         Dim PutINI As String = PutPapkaSaveOpenINI & "\FormNastroika.ini"
-        Dim NameSapkaINI As String = "FormNastroika"
+        Dim NameSekcii As String = "FormNastroika"
         If UnicodeNaitiFail(PutINI) = False Then UnicodeSozdatFile(PutINI)
 
         With FOknoNastrProgramm
-            UniWriteINI(PutINI, NameSapkaINI, "CheckCreateReservFile", CStr(.Check_CreateReservFile.CheckState))
-            UniWriteINI(PutINI, NameSapkaINI, "CheckIgnorDublicatNameFile", CStr(.Check_IgnorDublicatNameFile.CheckState))
+            UniWriteINI(PutINI, NameSekcii, "CheckCreateReservFile", CStr(.Check_CreateReservFile.CheckState))
+            UniWriteINI(PutINI, NameSekcii, "CheckIgnorDublicatNameFile", CStr(.Check_IgnorDublicatNameFile.CheckState))
 
-            UniWriteINI(PutINI, NameSapkaINI, "CheckSaveKoordinati", CStr(.Check_SaveKoordinatiFOknoAutoRep.CheckState))
-            UniWriteINI(PutINI, NameSapkaINI, "CheckProverkaObnovlenia", CStr(.Check_ProverkaObnovlenia.CheckState))
+            UniWriteINI(PutINI, NameSekcii, "CheckSaveKoordinati", CStr(.Check_SaveKoordinatiFOknoAutoRep.CheckState))
+            UniWriteINI(PutINI, NameSekcii, "CheckProverkaObnovlenia", CStr(.Check_ProverkaObnovlenia.CheckState))
         End With
     End Sub
 
@@ -26,12 +26,12 @@ Module FOknoNastrProgrammModulINI
         On Error Resume Next
 
         Dim PutINI As String = PutPapkaSaveOpenINI & "\FormNastroika.ini"
-        Dim NameSapkaINI As String = "FormNastroika"
+        Dim NameSekcii As String = "FormNastroika"
         If UnicodeNaitiFail(PutINI) = False Then UnicodeSozdatFile(PutINI)
 
         With FOknoAutoRep
-            UniWriteINI(PutINI, NameSapkaINI, "NumberXForm", CStr(.Width))
-            UniWriteINI(PutINI, NameSapkaINI, "NumberYForm", CStr(.Height))
+            UniWriteINI(PutINI, NameSekcii, "NumberXForm", CStr(.Width))
+            UniWriteINI(PutINI, NameSekcii, "NumberYForm", CStr(.Height))
         End With
     End Sub
 
@@ -39,15 +39,15 @@ Module FOknoNastrProgrammModulINI
         On Error Resume Next
 
         Dim PutINI As String = PutPapkaSaveOpenINI & "\FormNastroika.ini"
-        Dim NameSapkaINI As String = "FormNastroika"
+        Dim NameSekcii As String = "FormNastroika"
 
         ' Each read passes the current check state as the default value.
         With FOknoNastrProgramm
-            .Check_CreateReservFile.CheckState = CInt(UniGetINI(PutINI, NameSapkaINI, "CheckCreateReservFile", CStr(.Check_CreateReservFile.CheckState)))
-            .Check_IgnorDublicatNameFile.CheckState = CInt(UniGetINI(PutINI, NameSapkaINI, "CheckIgnorDublicatNameFile", CStr(.Check_IgnorDublicatNameFile.CheckState)))
+            .Check_CreateReservFile.CheckState = CInt(UniGetINI(PutINI, NameSekcii, "CheckCreateReservFile", CStr(.Check_CreateReservFile.CheckState)))
+            .Check_IgnorDublicatNameFile.CheckState = CInt(UniGetINI(PutINI, NameSekcii, "CheckIgnorDublicatNameFile", CStr(.Check_IgnorDublicatNameFile.CheckState)))
 
-            .Check_SaveKoordinatiFOknoAutoRep.CheckState = CInt(UniGetINI(PutINI, NameSapkaINI, "CheckSaveKoordinati", CStr(.Check_SaveKoordinatiFOknoAutoRep.CheckState)))
-            .Check_ProverkaObnovlenia.CheckState = CInt(UniGetINI(PutINI, NameSapkaINI, "CheckProverkaObnovlenia", CStr(.Check_ProverkaObnovlenia.CheckState)))
+            .Check_SaveKoordinatiFOknoAutoRep.CheckState = CInt(UniGetINI(PutINI, NameSekcii, "CheckSaveKoordinati", CStr(.Check_SaveKoordinatiFOknoAutoRep.CheckState)))
+            .Check_ProverkaObnovlenia.CheckState = CInt(UniGetINI(PutINI, NameSekcii, "CheckProverkaObnovlenia", CStr(.Check_ProverkaObnovlenia.CheckState)))
 
         End With
 
@@ -57,8 +57,8 @@ Module FOknoNastrProgrammModulINI
             If FOknoNastrProgramm.Check_SaveKoordinatiFOknoAutoRep.CheckState = CheckState.Checked Then
                 ' If CInt cannot convert a value, On Error Resume Next skips the line and that
                 ' dimension stays unchanged.
-                .Width = CInt(UniGetINI(PutINI, NameSapkaINI, "NumberXForm", "1100"))
-                .Height = CInt(UniGetINI(PutINI, NameSapkaINI, "NumberYForm", "760"))
+                .Width = CInt(UniGetINI(PutINI, NameSekcii, "NumberXForm", "1100"))
+                .Height = CInt(UniGetINI(PutINI, NameSekcii, "NumberYForm", "760"))
             End If
         End With
 

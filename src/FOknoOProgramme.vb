@@ -37,10 +37,10 @@ Public Class FOknoOProgramme
 
     End Sub
 
-    Private Sub Label_Site_Click(sender As Object, e As EventArgs) Handles TXT_Site.Click
+    Private Sub TXT_Site_Click(sender As Object, e As EventArgs) Handles TXT_Site.Click
         On Error Resume Next
         ' The label text is opened as shown, so it must be a complete address.
-        ShellExecute(Handle.ToInt32, "open", TXT_Site.Text, "", "", 5)
+        ShellExecute(Handle.ToInt32, "open", TXT_Site.Text, "", "", SW_SHOW)
 
     End Sub
 

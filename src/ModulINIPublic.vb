@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Text
 Imports kdmupdate
 Module ModulINIPublic
-    Public PutPapkaSaveOpenINI
+    Public PutPapkaSaveOpenINI As String
 
     Public PutPapkaProfil As String
 #Region "Параметры API запись и чтение строковые параметры из ini (Unicode) файла"
@@ -94,7 +94,7 @@ Module ModulINIPublic
         ' the count copied without the terminator, so Left drops the space padding: for a stored
         ' "abc" it returns 3 and the result is "abc".
         Buffer_all = Space(4096)
-        Dim Len_Buffer_all As Long
+        Dim Len_Buffer_all As Integer
         ' A missing section or key yields ParamDefault, not an empty string.
         Len_Buffer_all = GetPrivateProfileString(Section, ParamName, ParamDefault, Buffer_all, Len(Buffer_all), IniFileName)
         UniGetINI = Left(Buffer_all, Len_Buffer_all)

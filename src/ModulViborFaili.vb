@@ -1,5 +1,3 @@
-Imports System.Reflection
-Imports System.Runtime.InteropServices
 Imports System.IO
 
 Module ModulViborFaili
@@ -21,25 +19,25 @@ Module ModulViborFaili
     End Sub
 
     ''' <summary>
-    ''' XYZ uses the OpenFileDialog format "description|pattern; pattern", not the plain pattern
+    ''' Filter uses the OpenFileDialog format "description|pattern; pattern", not the plain pattern
     ''' list used for folder searches.
     ''' </summary>
-    Public Sub SubOtkritOknoDialogViborFail(Grid As DataGridView, XYZ As String)
+    Public Sub SubOtkritOknoDialogViborFail(Grid As DataGridView, Filter As String)
         On Error Resume Next
-        Dim [of] = New OpenFileDialog
-        With [of]
-            .Filter = XYZ
+        Dim Dialog = New OpenFileDialog
+        With Dialog
+            .Filter = Filter
             .Multiselect = True
         End With
 
-        If ([of].ShowDialog() = DialogResult.OK) Then
-            If [of].FileNames.Length = 1 Then
+        If (Dialog.ShowDialog() = DialogResult.OK) Then
+            If Dialog.FileNames.Length = 1 Then
                 ' Cell order must match the grid's columns: number, name, full path, False flag,
                 ' name without extension.
-                Grid.Rows.Add("", Path.GetFileName([of].FileNames(0)), [of].FileNames(0), False, Path.GetFileNameWithoutExtension([of].FileNames(0)))
+                Grid.Rows.Add("", Path.GetFileName(Dialog.FileNames(0)), Dialog.FileNames(0), False, Path.GetFileNameWithoutExtension(Dialog.FileNames(0)))
             Else
-                For i1 As Integer = 0 To [of].FileNames.Length - 1
-                    Grid.Rows.Add("", Path.GetFileName([of].FileNames(i1)), [of].FileNames(i1), False, Path.GetFileNameWithoutExtension([of].FileNames(i1)))
+                For i As Integer = 0 To Dialog.FileNames.Length - 1
+                    Grid.Rows.Add("", Path.GetFileName(Dialog.FileNames(i)), Dialog.FileNames(i), False, Path.GetFileNameWithoutExtension(Dialog.FileNames(i)))
                 Next
             End If
         End If
@@ -47,43 +45,42 @@ Module ModulViborFaili
 
     Public Sub SubVpisatVseFailiVPapke(ByVal Grid As DataGridView, ByVal Filter As String, ByVal VlozeniiPapki As Boolean)
         On Error Resume Next
-        Dim FLS As String
+        Dim PutPapka As String
         Dim files() As String
-        Dim PutKNastroikam As String
-        PutKNastroikam = ""
+        Dim StartPapka As String
+        StartPapka = ""
 
         ' The dialog starts with an empty initial path, so no folder is preselected.
-        Dim FFF = ClassFolderSelectDialog.Show(FOknoAutoRep.Handle, PutKNastroikam, "Select a folder")
-        FLS = FFF.FileName
+        PutPapka = ClassFolderSelectDialog.Show(FOknoAutoRep.Handle, StartPapka, "Select a folder").FileName
         ' Cancelling the dialog gives an empty name and adds nothing.
-        If FLS = "" Then Return
-        If UnicodeNaitiPapku(FLS) = False Then Return
+        If PutPapka = "" Then Return
+        If UnicodeNaitiPapku(PutPapka) = False Then Return
 
         ' Each pattern is searched separately, so all .dwg files are listed before any .dxf file.
         Dim filters As String() = Filter.Split("|"c)
-        For Each fi In filters
+        For Each Maska In filters
 
             ' Emptied first, so a search that fails adds nothing rather than the previous pattern's
             ' files again.
             files = {}
             If VlozeniiPapki Then
-                files = Directory.GetFiles(FLS, fi, SearchOption.AllDirectories)
+                files = Directory.GetFiles(PutPapka, Maska, SearchOption.AllDirectories)
             Else
-                files = Directory.GetFiles(FLS, fi, SearchOption.TopDirectoryOnly)
+                files = Directory.GetFiles(PutPapka, Maska, SearchOption.TopDirectoryOnly)
             End If
 
-            For j1 = 0 To files.Length - 1
+            For j = 0 To files.Length - 1
                 ' Rows are appended without checking whether the path is already in the grid.
-                Grid.Rows.Add("", Path.GetFileName(files(j1)), files(j1), False, Path.GetFileNameWithoutExtension(files(j1)))
+                Grid.Rows.Add("", Path.GetFileName(files(j)), files(j), False, Path.GetFileNameWithoutExtension(files(j)))
             Next
         Next
     End Sub
 
 
-    Public Sub SubTablDobavitFileDrop(File_names As String())
+    Public Sub SubTablDobavitFileDrop(FileNames As String())
         On Error Resume Next
 
-        For Each FilePath In File_names
+        For Each FilePath In FileNames
             If File.Exists(FilePath) Then   ' Собираем файлы
                 ' The extension is compared in lower case, so "A.DWG" is taken too; files with any other
                 ' extension are ignored.
@@ -101,18 +98,18 @@ Module ModulViborFaili
                     Dim Papka As String = FilePath
 
 
-                    Dim filters_massiv As String() = filters.Split("|"c)
-                    For Each fi In filters_massiv
+                    Dim Maski As String() = filters.Split("|"c)
+                    For Each Maska In Maski
 
                         files = {}
                         If VlozeniiPapki Then
-                            files = Directory.GetFiles(Papka, fi, SearchOption.AllDirectories)
+                            files = Directory.GetFiles(Papka, Maska, SearchOption.AllDirectories)
                         Else
-                            files = Directory.GetFiles(Papka, fi, SearchOption.TopDirectoryOnly)
+                            files = Directory.GetFiles(Papka, Maska, SearchOption.TopDirectoryOnly)
                         End If
 
-                        For j1 = 0 To files.Length - 1
-                            FOknoAutoRep.Tablica.Rows.Add("", Path.GetFileName(files(j1)), files(j1), False, Path.GetFileNameWithoutExtension(files(j1)))
+                        For j = 0 To files.Length - 1
+                            FOknoAutoRep.Tablica.Rows.Add("", Path.GetFileName(files(j)), files(j), False, Path.GetFileNameWithoutExtension(files(j)))
                         Next
 
                     Next
