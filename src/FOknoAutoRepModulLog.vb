@@ -1,19 +1,19 @@
 Module FOknoAutoRepModulLog
     ''' <summary>
     ''' Builds the log file name in the folder typed in Text_LogFolder and returns it even when that
-    ''' folder does not exist. Proverka tells the caller whether the folder exists.
+    ''' folder does not exist. PapkaEst tells the caller whether the folder exists.
     ''' </summary>
-    Public Function SubGetNameFileLog(ByRef Proverka As Boolean) As String
+    Public Function FunctGetNameFileLog(ByRef PapkaEst As Boolean) As String
         On Error Resume Next
 
         Dim PutPapkaLog As String = FOknoAutoRep.Text_LogFolder.Text
         Const FilePrefix As String = "AutoReplaceCAD - "
-        Const FileSufix As String = ".log"
+        Const FileSuffix As String = ".log"
 
         If System.IO.Directory.Exists(PutPapkaLog) Then
-            Proverka = True
+            PapkaEst = True
         Else
-            Proverka = False
+            PapkaEst = False
         End If
 
         ' The time uses hyphens because colons are not allowed in Windows file names. The name
@@ -21,7 +21,7 @@ Module FOknoAutoRepModulLog
         ' empty folder box the name starts with "\" and points at the root of the current drive.
         Dim DateTime_Now As Date = Now
         'ОБЯЗАТЕЛЬНО через Format иначе Тормоза при вызове Now при смене системной даты.
-        SubGetNameFileLog = PutPapkaLog & "\" & FilePrefix & Format(DateTime_Now, "dd-MM-yyyy HH-mm-ss") & FileSufix
+        FunctGetNameFileLog = PutPapkaLog & "\" & FilePrefix & Format(DateTime_Now, "dd-MM-yyyy HH-mm-ss") & FileSuffix
     End Function
 
     ''' <summary>
@@ -37,7 +37,7 @@ Module FOknoAutoRepModulLog
 
         With FOknoAutoRep.Tablica
             If .RowCount > 0 Then
-                Dim NameSekcii1 As String = "List"
+                Dim NameSekcii As String = "List"
                 For icolumn As Integer = 0 To .Columns.Count - 1
                     If icolumn = 0 Then
                         StrokaZapis = StrokaZapis & .Item(icolumn, ActiveStroka).Value
@@ -45,7 +45,7 @@ Module FOknoAutoRepModulLog
                         StrokaZapis = StrokaZapis & ";:;" & .Item(icolumn, ActiveStroka).Value
                     End If
                 Next
-                UniWriteINI(PutFail, NameSekcii1, CStr(ActiveStroka), StrokaZapis)
+                UniWriteINI(PutFail, NameSekcii, CStr(ActiveStroka), StrokaZapis)
 
             End If
         End With

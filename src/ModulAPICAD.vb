@@ -15,12 +15,12 @@ Module ModulAPICAD
     ''' </summary>
     Public Sub StartCAD(ByVal Tiho As Boolean)
         On Error Resume Next
-        Dim n As FOknoAutoRep = FOknoAutoRep
+        Dim Forma As FOknoAutoRep = FOknoAutoRep
         AppCADPodklusen = False
-        AppCADMarka = n.Combo_VersiaCAD.Text
+        AppCADMarka = Forma.Combo_VersiaCAD.Text
         Dim ProgId As String = FunctProgIdCAD()
 
-        AddProgressText(n.MSGOpenCAD.Text)
+        AddProgressText(Forma.MSGOpenCAD.Text)
         AppCAD = Nothing
         Dim Zapushen As Boolean = False
         Err.Clear()
@@ -30,7 +30,7 @@ Module ModulAPICAD
             AppCAD = CreateObject(ProgId)
             If AppCAD Is Nothing Then
                 AddProgressText("")
-                If Not Tiho Then MsgBox(n.MSGNotPosibleOpen.Text & vbCrLf & ProgId, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, NamePrograma)
+                If Not Tiho Then MsgBox(Forma.MSGNotPosibleOpen.Text & vbCrLf & ProgId, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, NamePrograma)
                 Exit Sub
             End If
             AppCAD.Visible = True
@@ -39,12 +39,11 @@ Module ModulAPICAD
         OleMessageFilter.Register()
 
         ' A program started just now is told apart from a running one that has no drawing open.
-        Dim Chertez As Object = Nothing
-        Chertez = AppCAD.ActiveDocument
+        Dim Chertez As Object = AppCAD.ActiveDocument
         If Chertez Is Nothing Then
             AddProgressText("")
-            If Not Tiho And Zapushen Then MsgBox(n.MSGCadNotOpen.Text & vbCrLf & n.MSGOkOpenCAD.Text, MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, NamePrograma)
-            If Not Tiho And Not Zapushen Then MsgBox(n.MSGNotOpenDrawing.Text, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, NamePrograma)
+            If Not Tiho And Zapushen Then MsgBox(Forma.MSGCadNotOpen.Text & vbCrLf & Forma.MSGOkOpenCAD.Text, MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, NamePrograma)
+            If Not Tiho And Not Zapushen Then MsgBox(Forma.MSGNotOpenDrawing.Text, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, NamePrograma)
             Exit Sub
         End If
         AddProgressText("")
@@ -56,7 +55,7 @@ Module ModulAPICAD
     ''' means the version-less ProgId; the others end in their version number, e.g. "2021 - 24".
     ''' </summary>
     Private Function FunctProgIdCAD() As String
-        Dim n As FOknoAutoRep = FOknoAutoRep
+        Dim Forma As FOknoAutoRep = FOknoAutoRep
         Select Case AppCADMarka
             Case "nanoCAD" : Return "nanoCAD.Application"
             Case "ZWCAD" : Return "ZWCAD.Application"
@@ -65,8 +64,8 @@ Module ModulAPICAD
             Case "ProgeCAD" : Return "ProgeCAD.Application"
             Case "IntelliCAD" : Return "Icad.Application"
         End Select
-        If n.Combo_NomerAutoCAD.SelectedIndex <= 0 Then Return "AutoCAD.Application"
-        Return "AutoCAD.Application." & Trim(Split(n.Combo_NomerAutoCAD.Text, "-")(1))
+        If Forma.Combo_NomerAutoCAD.SelectedIndex <= 0 Then Return "AutoCAD.Application"
+        Return "AutoCAD.Application." & Trim(Split(Forma.Combo_NomerAutoCAD.Text, "-")(1))
     End Function
 
     ''' <summary>

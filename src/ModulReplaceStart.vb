@@ -13,30 +13,30 @@ Module ModulReplaceStart
     ''' replace or save does not stop the loop; a row whose file did not open is skipped, and only a
     ''' row whose drawing was saved is marked done below.
     ''' </summary>
-    Public Sub SubReplaceStart(ByVal SaveAsVersia As Integer, ByVal SaveAsALL As String)
+    Public Sub SubReplaceStart(ByVal SaveAsVersia As Integer, ByVal SaveAsDWGorDXF As String)
         On Error Resume Next
-        Dim Err As Boolean
+        Dim EstPapkaLog As Boolean
         Dim NameFileLog As String = ""
         Dim NameFile, PutFileTecyshii As String
-        Dim DefScanStart As Integer = 0
+        Dim PoslednyaStroka As Integer
         Dim FileSoxr As String = ""
-        Dim n As FOknoAutoRep = FOknoAutoRep
+        Dim Forma As FOknoAutoRep = FOknoAutoRep
 
         Call SubGetListTextTablica()
 
-        If n.Check_LogFolder.Checked Then
-            NameFileLog = SubGetNameFileLog(Err)
+        If Forma.Check_LogFolder.Checked Then
+            NameFileLog = FunctGetNameFileLog(EstPapkaLog)
         End If
 
-        DefScanStart = FOknoAutoRep.Tablica.RowCount - 1
-        n.FileProgress.Minimum = 0
-        FOknoAutoRep.FileProgress.Maximum = DefScanStart
-        For i As Integer = 0 To DefScanStart
+        PoslednyaStroka = FOknoAutoRep.Tablica.RowCount - 1
+        Forma.FileProgress.Minimum = 0
+        FOknoAutoRep.FileProgress.Maximum = PoslednyaStroka
+        For i As Integer = 0 To PoslednyaStroka
             FOknoAutoRep.FileProgress.Value = i + 1
             If PrervatProverka() Then Exit For
             ' Rows already marked in StolbecStart are skipped only when this option is set. Rows
             ' are marked after a successful save, so a rerun continues with the rest.
-            If n.Option_RunOnlyNoCheckFiles.Checked Then
+            If Forma.Option_RunOnlyNoCheckFiles.Checked Then
                 If FOknoAutoRep.Tablica.Item(StolbecStart, i).Value = True Then
                     Continue For
                 End If
@@ -44,7 +44,6 @@ Module ModulReplaceStart
             FOknoAutoRep.Tablica.CurrentCell = FOknoAutoRep.Tablica.Rows(i).Cells(StolbecName) ' чтобы прокручивалось
             NameFile = FOknoAutoRep.Tablica.Item(StolbecName, i).Value
             PutFileTecyshii = FOknoAutoRep.Tablica.Item(StolbecFullPut, i).Value
-            Dim Slesh As String = Replace(PutFileTecyshii, "\", "\\")
             AddProgressText("Open File ...")
             ' Lets the progress text repaint before the open call blocks the form.
             Application.DoEvents()
@@ -63,20 +62,20 @@ Module ModulReplaceStart
             End If
             ' The output path is chosen only after replacement. In overwrite mode it is the
             ' original path, so SaveAs writes over the source.
-            FileSoxr = FunctGetDocFullName(NameFile, PutFileTecyshii, SaveAsALL)
+            FileSoxr = FunctGetDocFullName(NameFile, PutFileTecyshii, SaveAsDWGorDXF)
             AddProgressText("Save File ...")
-            Information.Err.Clear()
+            Err.Clear()
             ThisDrawing.Saveas(FileSoxr, SaveAsVersia)
-            Dim Sohranen As Boolean = (Information.Err.Number = 0)
+            Dim Sohranen As Boolean = (Err.Number = 0)
 
             ' Without this option each drawing stays open in the CAD application.
-            If n.Check_ClosePosleStart.Checked Then
+            If Forma.Check_ClosePosleStart.Checked Then
                 AddProgressText("Close File ...")
                 ThisDrawing.Close(False)
             End If
             ' A drawing that was not saved stays unmarked, so a rerun of unmarked files tries it again.
             If Sohranen Then FOknoAutoRep.Tablica.Item(StolbecStart, i).Value = True
-            If n.Check_LogFolder.Checked Then
+            If Forma.Check_LogFolder.Checked Then
                 SubSaveLogStroka(NameFileLog, i)
             End If
             If PrervatProverka() Then
@@ -90,48 +89,48 @@ Module ModulReplaceStart
         End If
         FOknoAutoRep.FileProgress.Value = 0
         AddProgressText("Ok")
-        n = Nothing
+        Forma = Nothing
     End Sub
     Public Sub SubGetListTextTablica()
         On Error Resume Next
-        Dim n As FOknoAutoRep = FOknoAutoRep
+        Dim Forma As FOknoAutoRep = FOknoAutoRep
         ' An empty table leaves one entry whose Count of -1 applies no row, not the previous run's list.
         ReDim ListTextTablica(0)
         ListTextTablica(0).Count = -1
-        If n.TextTablica.Rows.Count = 0 Then Exit Sub
-        Dim Count As Integer = n.TextTablica.RowCount - 1
+        If Forma.TextTablica.Rows.Count = 0 Then Exit Sub
+        Dim Count As Integer = Forma.TextTablica.RowCount - 1
         ReDim ListTextTablica(Count)
         For i As Integer = 0 To Count
             ' Every entry stores the last index, not the row count. Three rows give Count = 2,
             ' which FunZamenitText reads from entry 0.
             ListTextTablica(i).Count = Count
-            ListTextTablica(i).PoiskTEXT = n.TextTablica.Item("TextColumnShto", i).Value
-            ListTextTablica(i).ZamenaTEXT = n.TextTablica.Item("TextColumnShem", i).Value
-            ListTextTablica(i).AtributTAG = n.TextTablica.Item("TextColumnAtribut", i).Value
+            ListTextTablica(i).PoiskTEXT = Forma.TextTablica.Item("TextColumnShto", i).Value
+            ListTextTablica(i).ZamenaTEXT = Forma.TextTablica.Item("TextColumnShem", i).Value
+            ListTextTablica(i).AtributTAG = Forma.TextTablica.Item("TextColumnAtribut", i).Value
         Next
-        n = Nothing
+        Forma = Nothing
     End Sub
     Public Sub SubViborReplace()
         On Error Resume Next
-        Dim n As FOknoAutoRep = FOknoAutoRep
+        Dim Forma As FOknoAutoRep = FOknoAutoRep
 
         If PrervatProverka() Then Exit Sub
-        Dim Vesr As Integer = 5
+        Dim RezhimVibora As Integer = 5
         ' The value is passed on as the selection mode for SelectionSets.Select.
-        If AppCADMarka = "IntelliCAD" Or AppCADMarka = "ProgeCAD" Then Vesr = 11
+        If AppCADMarka = "IntelliCAD" Or AppCADMarka = "ProgeCAD" Then RezhimVibora = 11
         Dim NameLayouts As String = ""
-        If n.Option_OnlyLayouts.Checked Then NameLayouts = n.Text_NameLayouts.Text
-        UseRegex = n.Check_UseRegex.Checked
-        UseSlovoCeloe = n.Check_SlovoCeloe.Checked
-        UseRegistr = n.Check_UchitivatRegistr.Checked
+        If Forma.Option_OnlyLayouts.Checked Then NameLayouts = Forma.Text_NameLayouts.Text
+        UseRegex = Forma.Check_UseRegex.Checked
+        UseSlovoCeloe = Forma.Check_SlovoCeloe.Checked
+        UseRegistr = Forma.Check_UchitivatRegistr.Checked
 
         Dim SloiLayer As String = ""
-        If n.Check_OnlyLayer.CheckState = CheckState.Checked Then
-            SloiLayer = n.Text_NameLayers.Text
+        If Forma.Check_OnlyLayer.CheckState = CheckState.Checked Then
+            SloiLayer = Forma.Text_NameLayers.Text
         Else
             ' Builds a comma list of layers that are unlocked, on and thawed, for use as a layer
             ' filter.
-            If n.Check_IgnorSloiZablokir.CheckState = CheckState.Checked Then
+            If Forma.Check_IgnorSloiZablokir.CheckState = CheckState.Checked Then
                 For Each SloiItem As Object In ThisDrawing.Layers
                     If SloiItem.Lock = False Then
                         If SloiItem.LayerOn = True Then
@@ -152,7 +151,7 @@ Module ModulReplaceStart
         CountMLeader = 0
         CountTableText = 0
         CountAttributText = 0
-        If n.Option_OdinStroka.Checked Then
+        If Forma.Option_OdinStroka.Checked Then
             OptionOdinStroka = True
         Else
             OptionOdinStroka = False
@@ -160,20 +159,20 @@ Module ModulReplaceStart
 
         ' Stop requests are checked between entity types, so a stop takes effect only after the
         ' current type finishes.
-        If n.Check_OdnoStrokText.Checked Then Call SubReplaceDText(Vesr, NameLayouts, SloiLayer)
+        If Forma.Check_OdnoStrokText.Checked Then Call SubReplaceDText(RezhimVibora, NameLayouts, SloiLayer)
         If PrervatProverka() Then Exit Sub
-        If n.Check_MnogoStrokText.Checked Then Call SubReplaceMText(Vesr, NameLayouts, SloiLayer)
+        If Forma.Check_MnogoStrokText.Checked Then Call SubReplaceMText(RezhimVibora, NameLayouts, SloiLayer)
         If PrervatProverka() Then Exit Sub
-        If n.Check_RazmeriText.Checked Then Call SubReplaceDimText(Vesr, NameLayouts, SloiLayer)
+        If Forma.Check_RazmeriText.Checked Then Call SubReplaceDimText(RezhimVibora, NameLayouts, SloiLayer)
         If PrervatProverka() Then Exit Sub
-        If n.Check_VinoskiText.Checked Then Call SubReplaceMLeader(Vesr, NameLayouts, SloiLayer)
+        If Forma.Check_VinoskiText.Checked Then Call SubReplaceMLeader(RezhimVibora, NameLayouts, SloiLayer)
         If PrervatProverka() Then Exit Sub
-        If n.Check_TabliciText.Checked Then Call SubReplaceTableText(Vesr, NameLayouts, SloiLayer)
+        If Forma.Check_TabliciText.Checked Then Call SubReplaceTableText(RezhimVibora, NameLayouts, SloiLayer)
         If PrervatProverka() Then Exit Sub
-        If n.Check_AtributiText.Checked Then Call SubReplaceAttributText(Vesr, NameLayouts, SloiLayer)
+        If Forma.Check_AtributiText.Checked Then Call SubReplaceAttributText(RezhimVibora, NameLayouts, SloiLayer)
         If PrervatProverka() Then Exit Sub
-        If n.Check_VnutriBlock.Checked Then Call SubReplaceVBlockText(Vesr, NameLayouts, SloiLayer)
-        n = Nothing
+        If Forma.Check_VnutriBlock.Checked Then Call SubReplaceVBlockText(RezhimVibora, NameLayouts, SloiLayer)
+        Forma = Nothing
     End Sub
     ''' <summary>
     ''' Applies the table rows in order. Once a row changes the text, later rows work on the changed
@@ -182,20 +181,20 @@ Module ModulReplaceStart
     Public Function FunZamenitText(ByVal TextString As String, ByVal ShoZamena As String, ByVal AtributTAG As String, ByRef EstZamena As Boolean)
         On Error Resume Next
         Dim OtvetTextString As String = TextString
-        Dim PoiskTEXT, ZamenaTEXT, AtributTAG1 As String
-        Dim FlagSleduishecosloAlsoEstZamena As Boolean = False
+        Dim PoiskTEXT, ZamenaTEXT, AtributTAGStroki As String
+        Dim BilaZamena As Boolean = False
         Dim Count As Integer = ListTextTablica(0).Count
         For i As Integer = 0 To Count
             ' Reset for every row. The overall result comes from the flag set below.
             EstZamena = False
             PoiskTEXT = ListTextTablica(i).PoiskTEXT
             ZamenaTEXT = ListTextTablica(i).ZamenaTEXT
-            AtributTAG1 = ListTextTablica(i).AtributTAG
+            AtributTAGStroki = ListTextTablica(i).AtributTAG
             If ShoZamena = "AttributText" Then
                 ' A row with a tag applies only to attributes with that tag. A row without a tag
                 ' applies to every attribute.
-                If AtributTAG1 <> "" Then
-                    If AtributTAG1 = AtributTAG Then
+                If AtributTAGStroki <> "" Then
+                    If AtributTAGStroki = AtributTAG Then
                         OtvetTextString = ReplaceText(EstZamena, TextString, PoiskTEXT, ZamenaTEXT, UseRegex, UseSlovoCeloe, UseRegistr)
                     End If
                 Else
@@ -214,50 +213,48 @@ Module ModulReplaceStart
                 ' In single-row mode the first row that changes the text wins.
                 If OptionOdinStroka Then Return OtvetTextString
                 TextString = OtvetTextString
-                FlagSleduishecosloAlsoEstZamena = True
+                BilaZamena = True
             End If
         Next
-        If FlagSleduishecosloAlsoEstZamena Then EstZamena = True
+        If BilaZamena Then EstZamena = True
         Return OtvetTextString
     End Function
     Public Function FunctGetDocFullName(ByVal NameFile As String, ByVal PolniiPutFail As String, ByVal DWGDXF As String)
         On Error Resume Next
-        Dim PutFileTecyshiiTextBox As String = System.IO.Path.GetDirectoryName(PolniiPutFail)
+        Dim PapkaIshodnogoFaila As String = System.IO.Path.GetDirectoryName(PolniiPutFail)
         Dim NameFileWithoutExtension As String = System.IO.Path.GetFileNameWithoutExtension(NameFile)
-        Dim n As FOknoAutoRep = FOknoAutoRep
-        Dim PutFileTecyshii As String = PutFileTecyshiiTextBox
+        Dim Forma As FOknoAutoRep = FOknoAutoRep
+        Dim PutFileTecyshii As String = PapkaIshodnogoFaila
 
         ' The first checked save option decides the target folder.
         Select Case True
-            Case n.Option_SaveRadomSFailom.Checked
-                PutFileTecyshii = PutFileTecyshiiTextBox
+            Case Forma.Option_SaveRadomSFailom.Checked
+                PutFileTecyshii = PapkaIshodnogoFaila
 
-            Case n.Option_SaveVPapku.Checked
-                Dim p As String = n.Text_PutPapkaSaveVPapku.Text
-                If Not UnicodeNaitiPapku(p) Then UnicodeSozdatFolder(p)
-                PutFileTecyshii = p
-            Case n.Option_SaveNewPapkaSave.Checked
-                Dim NewName As String = n.Text_NameNewPapkaSave.Text
+            Case Forma.Option_SaveVPapku.Checked
+                Dim PutPapka As String = Forma.Text_PutPapkaSaveVPapku.Text
+                If Not UnicodeNaitiPapku(PutPapka) Then UnicodeSozdatFolder(PutPapka)
+                PutFileTecyshii = PutPapka
+            Case Forma.Option_SaveNewPapkaSave.Checked
+                Dim NameNewPapka As String = Forma.Text_NameNewPapkaSave.Text
                 ' The new folder is created under the source file's folder.
-                PutFileTecyshii = PutFileTecyshiiTextBox & "\" & NewName
+                PutFileTecyshii = PapkaIshodnogoFaila & "\" & NameNewPapka
                 If Not UnicodeNaitiPapku(PutFileTecyshii) Then UnicodeSozdatFolder(PutFileTecyshii)
 
-            Case n.Option_SaveZamenitFile.Checked
+            Case Forma.Option_SaveZamenitFile.Checked
                 AddProgressText("Save .bak file ...")
                 Application.DoEvents()
                 Application.DoEvents()
                 If FOknoNastrProgramm.Check_CreateReservFile.Checked Then
                     ' The backup is written next to the original before SaveAs overwrites it.
-                    Dim p As String = PutFileTecyshiiTextBox & "\" & NameFileWithoutExtension & " - reserve.dwg"
-                    UnicodeCopyFile(PolniiPutFail, p)
+                    Dim PutReservFile As String = PapkaIshodnogoFaila & "\" & NameFileWithoutExtension & " - reserve.dwg"
+                    UnicodeCopyFile(PolniiPutFail, PutReservFile)
                 End If
                 ' The original path is returned unchanged, without the DWGDXF extension.
                 Return PolniiPutFail
         End Select
 
-        Dim PutFileTecyshiiPlusNameFile As String = PutFileTecyshii & "/" & NameFileWithoutExtension & "." & DWGDXF
-        PutFileTecyshiiPlusNameFile = ProverkaEstFileToNomer(PutFileTecyshii, NameFileWithoutExtension, DWGDXF)
-        Return PutFileTecyshiiPlusNameFile
+        Return ProverkaEstFileToNomer(PutFileTecyshii, NameFileWithoutExtension, DWGDXF)
     End Function
 
 End Module
