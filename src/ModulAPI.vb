@@ -564,15 +564,15 @@ Module ModulAPI
             ReplaceTextToNumber = strString                     ' если нет, то оставляем строку без изменений
         Else
             Dim intCounter As Short     ' счетчик
-            Dim srtSymbol As String     ' символ
+            Dim strSymbol As String     ' символ
             Dim strTmp As String        ' временная строка
             strTmp = strString          ' строка присваивается временной
             For intCounter = 1 To Len(strString)        'циклом заменяем буквы и знаки кодами АСКИ
-                srtSymbol = Mid$(strString, intCounter, 1)
-                If InStr(1, "АБВГДЕЁЖЗИЙКЛМНОПРСТУФХЦЧШЩЪЫЬЭЮЯ.-/,;:ABCDEFGHIJKLMNOPQRSTUVWXYZ", srtSymbol, vbTextCompare) <> 0 Then
+                strSymbol = Mid$(strString, intCounter, 1)
+                If InStr(1, "АБВГДЕЁЖЗИЙКЛМНОПРСТУФХЦЧШЩЪЫЬЭЮЯ.-/,;:ABCDEFGHIJKLMNOPQRSTUVWXYZ", strSymbol, vbTextCompare) <> 0 Then
                     ' Each listed character is replaced by its character code, and spaces are
                     ' dropped. For example "A-1" becomes "65451" (A=65, -=45).
-                    strTmp = Replace(strTmp, srtSymbol, Asc(srtSymbol))
+                    strTmp = Replace(strTmp, strSymbol, Asc(strSymbol))
                     strTmp = Replace(strTmp, " ", "")
                 End If
             Next

@@ -42,12 +42,10 @@ Module ModulReplace
             If .Option_ViborDoc.Checked = True Then
                 ' The document active after Add is the one reactivated and closed without saving
                 ' once SubReplaceStart returns.
-                Dim NewDoc = AppCAD.Application.Documents.add()
+                AppCAD.Application.Documents.add()
                 ActivDocument = AppCAD.ActiveDocument
-                'Sozdaem pustoy54
+                'Sozdaem pustoy
                 If AppCADPodklusen = False Then Exit Sub
-                Dim MarkaCADForzamena As String
-                MarkaCADForzamena = AppCADMarka
                 ' Each call reads the combo box and the CAD preferences again.
                 Dim CAD_version_save As Integer = FunctSaveAsVersia().SaveAsVersia
                 Dim CAD_dwg_dxf As String = FunctSaveAsVersia().SaveAsDWGorDXF
@@ -104,94 +102,94 @@ Module ModulReplace
         On Error Resume Next
         Dim obektmass As MassivVersia
         obektmass = New MassivVersia
-        Dim СurrentVersia As Object
-        Dim Curr As Object
+        Dim OpenSave As Object
+        Dim SaveAsType As Object
         ' 60 stays when the preference cannot be read, because On Error Resume Next skips the
         ' failure, and also for the listed brands that have no case body.
-        Curr = 60
+        SaveAsType = 60
         Select Case AppCADMarka
             Case "AutoCAD"
-                СurrentVersia = AppCAD.Preferences.OpenSave
-                Curr = СurrentVersia.SaveAsType
+                OpenSave = AppCAD.Preferences.OpenSave
+                SaveAsType = OpenSave.SaveAsType
             Case "nanoCAD"
-                Curr = 48
+                SaveAsType = 48
             Case "ZWCAD"
             Case "BricsCAD"
             Case "GstarCAD"
             Case "ProgeCAD"
             Case "IntelliCAD"
             Case Else
-                СurrentVersia = AppCAD.Preferences.OpenSave
-                Curr = СurrentVersia.SaveAsType
+                OpenSave = AppCAD.Preferences.OpenSave
+                SaveAsType = OpenSave.SaveAsType
         End Select
 
         ' An index outside 0 to 19, including -1 for no selection, returns a MassivVersia with its
         ' fields unset.
         Select Case FOknoAutoRep.Combo_SaveVersia.SelectedIndex
             Case 0
-                If CInt(Curr) Mod 2 = 0 Then
-                    obektmass.SaveAsVersia = CStr(Curr)
+                If CInt(SaveAsType) Mod 2 = 0 Then
+                    obektmass.SaveAsVersia = CInt(SaveAsType)
                     obektmass.SaveAsDWGorDXF = "dwg"
                 Else
-                    obektmass.SaveAsVersia = CStr(Curr)
+                    obektmass.SaveAsVersia = CInt(SaveAsType)
                     obektmass.SaveAsDWGorDXF = "dxf"
                 End If
             Case 1
-                obektmass.SaveAsVersia = "1"
+                obektmass.SaveAsVersia = 1
                 obektmass.SaveAsDWGorDXF = "dxf"
             Case 2
-                obektmass.SaveAsVersia = "4"
+                obektmass.SaveAsVersia = 4
                 obektmass.SaveAsDWGorDXF = "dwg"
             Case 3
-                obektmass.SaveAsVersia = "5"
+                obektmass.SaveAsVersia = 5
                 obektmass.SaveAsDWGorDXF = "dxf"
             Case 4
-                obektmass.SaveAsVersia = "8"
+                obektmass.SaveAsVersia = 8
                 obektmass.SaveAsDWGorDXF = "dwg"
             Case 5
-                obektmass.SaveAsVersia = "9"
+                obektmass.SaveAsVersia = 9
                 obektmass.SaveAsDWGorDXF = "dxf"
             Case 6
-                obektmass.SaveAsVersia = "12"
+                obektmass.SaveAsVersia = 12
                 obektmass.SaveAsDWGorDXF = "dwg"
             Case 7
-                obektmass.SaveAsVersia = "13"
+                obektmass.SaveAsVersia = 13
                 obektmass.SaveAsDWGorDXF = "dxf"
             Case 8
-                obektmass.SaveAsVersia = "24"
+                obektmass.SaveAsVersia = 24
                 obektmass.SaveAsDWGorDXF = "dwg"
             Case 9
-                obektmass.SaveAsVersia = "25"
+                obektmass.SaveAsVersia = 25
                 obektmass.SaveAsDWGorDXF = "dxf"
             Case 10
-                obektmass.SaveAsVersia = "36"
+                obektmass.SaveAsVersia = 36
                 obektmass.SaveAsDWGorDXF = "dwg"
             Case 11
-                obektmass.SaveAsVersia = "37"
+                obektmass.SaveAsVersia = 37
                 obektmass.SaveAsDWGorDXF = "dxf"
             Case 12
-                obektmass.SaveAsVersia = "48"
+                obektmass.SaveAsVersia = 48
                 obektmass.SaveAsDWGorDXF = "dwg"
             Case 13
-                obektmass.SaveAsVersia = "49"
+                obektmass.SaveAsVersia = 49
                 obektmass.SaveAsDWGorDXF = "dxf"
             Case 14
-                obektmass.SaveAsVersia = "60"
+                obektmass.SaveAsVersia = 60
                 obektmass.SaveAsDWGorDXF = "dwg"
             Case 15
-                obektmass.SaveAsVersia = "61"
+                obektmass.SaveAsVersia = 61
                 obektmass.SaveAsDWGorDXF = "dxf"
             Case 16
-                obektmass.SaveAsVersia = "64"
+                obektmass.SaveAsVersia = 64
                 obektmass.SaveAsDWGorDXF = "dwg"
             Case 17
-                obektmass.SaveAsVersia = "65"
+                obektmass.SaveAsVersia = 65
                 obektmass.SaveAsDWGorDXF = "dxf"
             Case 18
-                obektmass.SaveAsVersia = "70"
+                obektmass.SaveAsVersia = 70
                 obektmass.SaveAsDWGorDXF = "dwg"
             Case 19
-                obektmass.SaveAsVersia = "71"
+                obektmass.SaveAsVersia = 71
                 obektmass.SaveAsDWGorDXF = "dxf"
         End Select
 

@@ -55,9 +55,9 @@ Module ModulReplaceAttributText
             If UBound(arrAttributes) > -1 Then
                 For Iter = 0 To UBound(arrAttributes)
                     Dim OldString As String = arrAttributes(Iter).TextString
-                    Dim AttText As String = arrAttributes(Iter).TagString
+                    Dim AttTag As String = arrAttributes(Iter).TagString
                     Dim Zamena As Boolean = False
-                    Dim NewString As String = FunZamenitText(OldString, "AttributText", AttText, Zamena)
+                    Dim NewString As String = FunZamenitText(OldString, "AttributText", AttTag, Zamena)
                     If Zamena = True Then
                         arrAttributes(Iter).TextString = NewString
                     End If
@@ -68,9 +68,9 @@ Module ModulReplaceAttributText
             If UBound(arrConstantAttributes) > -1 Then
                 For Iter = 0 To UBound(arrConstantAttributes)
                     Dim OldString As String = arrConstantAttributes(Iter).TextString
-                    Dim AttText As String = arrConstantAttributes(Iter).TagString
+                    Dim AttTag As String = arrConstantAttributes(Iter).TagString
                     Dim Zamena As Boolean = False
-                    Dim NewString As String = FunZamenitText(OldString, "AttributText", AttText, Zamena)
+                    Dim NewString As String = FunZamenitText(OldString, "AttributText", AttTag, Zamena)
                     If Zamena = True Then
                         arrConstantAttributes(Iter).TextString = NewString
                     End If

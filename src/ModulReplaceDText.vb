@@ -11,27 +11,27 @@ Module ModulReplaceDText
         ' Adding a selection set whose name already exists fails, so any old SS1 is removed first.
         SubDelSelectionSets("SS1")
         Dim SourceSelSetObj As Object = ThisDrawing.SelectionSets.add("SS1")
-        Dim codes(0) As Short     ' Creates an array
-        Dim GroupCode(0) As Object
-        ' These are DXF group codes. 0 is the entity type, 410 the layout and 8 the layer. Both
+        Dim GroupCode(0) As Short     ' Creates an array
+        Dim ValueCode(0) As Object
+        ' These are DXF group GroupCode. 0 is the entity type, 410 the layout and 8 the layer. Both
         ' arrays grow together so each code stays paired with its value.
-        codes(0) = 0
-        GroupCode(0) = "TEXT"
+        GroupCode(0) = 0
+        ValueCode(0) = "TEXT"
 
         If VkladkaPoisk <> "" Then
-            ReDim Preserve codes(UBound(codes) + 1)
             ReDim Preserve GroupCode(UBound(GroupCode) + 1)
-            codes(UBound(codes)) = 410
-            GroupCode(UBound(GroupCode)) = VkladkaPoisk
+            ReDim Preserve ValueCode(UBound(ValueCode) + 1)
+            GroupCode(UBound(GroupCode)) = 410
+            ValueCode(UBound(ValueCode)) = VkladkaPoisk
         End If
         If SpisokSloev <> "" Then
-            ReDim Preserve codes(UBound(codes) + 1)
             ReDim Preserve GroupCode(UBound(GroupCode) + 1)
-            codes(UBound(codes)) = 8
-            GroupCode(UBound(GroupCode)) = SpisokSloev
+            ReDim Preserve ValueCode(UBound(ValueCode) + 1)
+            GroupCode(UBound(GroupCode)) = 8
+            ValueCode(UBound(ValueCode)) = SpisokSloev
         End If
 
-        SourceSelSetObj.Select(Mode, , , codes, GroupCode)
+        SourceSelSetObj.Select(Mode, , , GroupCode, ValueCode)
 
         If SourceSelSetObj.Count - 1 = -1 Then Exit Sub
         Dim EstZamena As Boolean

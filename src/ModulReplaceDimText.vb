@@ -17,26 +17,26 @@ Module ModulReplaceDimText
             Select1 = ThisDrawing.SelectionSets.add("SS1")
             ' The two arrays are parallel filter pairs. Code 0 is the entity type, 410 the layout
             ' and 8 the layer, and an empty layout or layer string adds no pair.
-            Dim GroupCod1(0) As Short
-            Dim GroupSear1(0) As Object
+            Dim GroupCode(0) As Short
+            Dim ValueCode(0) As Object
 
-            GroupCod1(0) = 0
-            GroupSear1(0) = "DIMENSION"
+            GroupCode(0) = 0
+            ValueCode(0) = "DIMENSION"
 
             If VkladkaPoisk <> "" Then
-                ReDim Preserve GroupCod1(UBound(GroupCod1) + 1)
-                ReDim Preserve GroupSear1(UBound(GroupSear1) + 1)
-                GroupCod1(UBound(GroupCod1)) = 410
-                GroupSear1(UBound(GroupSear1)) = VkladkaPoisk
+                ReDim Preserve GroupCode(UBound(GroupCode) + 1)
+                ReDim Preserve ValueCode(UBound(ValueCode) + 1)
+                GroupCode(UBound(GroupCode)) = 410
+                ValueCode(UBound(ValueCode)) = VkladkaPoisk
             End If
             If SpisokSloev <> "" Then
-                ReDim Preserve GroupCod1(UBound(GroupCod1) + 1)
-                ReDim Preserve GroupSear1(UBound(GroupSear1) + 1)
-                GroupCod1(UBound(GroupCod1)) = 8
-                GroupSear1(UBound(GroupSear1)) = SpisokSloev
+                ReDim Preserve GroupCode(UBound(GroupCode) + 1)
+                ReDim Preserve ValueCode(UBound(ValueCode) + 1)
+                GroupCode(UBound(GroupCode)) = 8
+                ValueCode(UBound(ValueCode)) = SpisokSloev
             End If
             'Выборка объектов
-            Select1.Select(Mode, , , GroupCod1, GroupSear1)
+            Select1.Select(Mode, , , GroupCode, ValueCode)
             If Select1.Count - 1 = -1 Then Exit Sub
             For Each Entity In Select1
                 Tip = Entity

@@ -45,7 +45,6 @@ Module ModulReplaceRegEx
         TextString = Replace(TextString, "\U+2030", "‰")    '‰
         TextString = Replace(TextString, "\U+2264", "≤")    '≤
         TextString = Replace(TextString, "\U+2265", "≥")    '≥
-        TextString = Replace(TextString, "\U+2220", "∠")    '∠
 
         ' RegOptions is shared with the unformat patterns, so it must be set before
         ' RegExUnformatText runs.
@@ -158,9 +157,9 @@ Module ModulReplaceRegEx
         On Error Resume Next
         Dim Regx As New Regex(Pat, RegOptions)
         Dim M As Match
-        Dim MatchCount, I, NK, NK0, NKINDEX As Integer
+        Dim UdalenoSimvolov, I, NK, NK0, NKINDEX As Integer
         'NK - number of row in original text
-        MatchCount = 0 : NKINDEX = 0
+        UdalenoSimvolov = 0 : NKINDEX = 0
         For Each M In Regx.Matches(SString)
 
             NK = M.Index
@@ -168,13 +167,13 @@ Module ModulReplaceRegEx
             ' M.Index refers to the unchanged SString; subtracting the characters already removed
             ' gives the position in the shrunken lists. Example: matches at 2 (length 3) and 10
             ' (length 2) remove slots 2 to 4, then 7 to 8.
-            NKINDEX = NK - MatchCount
+            NKINDEX = NK - UdalenoSimvolov
             ' Removing from the end keeps the remaining indexes of this match valid.
             For I = NKINDEX + NK0 - 1 To NKINDEX Step -1
                 UnformatListText.RemoveAt(I)
                 UnformatListNumText.RemoveAt(I)
             Next I
-            MatchCount = MatchCount + NK0
+            UdalenoSimvolov = UdalenoSimvolov + NK0
         Next M
         Return Regx.Replace(SString, Newstr)
 

@@ -89,10 +89,10 @@ Module ModulReplaceVBlockText
 					If Forma.Check_VinoskiText.Checked Then
 						AddProgressText("Replace in Block - MLeader...")
 						Dim ML_OldText As String = CADEnt.TextString
-						Dim CheckMZamena As Boolean = False
+						Dim CheckMLZamena As Boolean = False
 						If ML_OldText <> "" Then
-							ML_OldText = FunZamenitText(ML_OldText, "MLeaderText", "", CheckMZamena)
-							If CheckMZamena Then
+							ML_OldText = FunZamenitText(ML_OldText, "MLeaderText", "", CheckMLZamena)
+							If CheckMLZamena Then
 								CADEnt.TextString = ML_OldText
 							End If
 						End If
