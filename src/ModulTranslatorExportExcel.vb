@@ -8,30 +8,30 @@ Module ModulTranslatorExportExcel
     Sub SubTranslatorExportExcel()
         On Error Resume Next
 
-        Dim Result As String = FunctionDialogSaveFailExcel()
-        If Result = "" Then Exit Sub
+        Dim PutFile As String = FunctionDialogSaveFailExcel()
+        If PutFile = "" Then Exit Sub
 
         Dim Form As FOknoAutoRep = FOknoAutoRep
 
-        Dim static_xlsApp, static_xlsBook, static_xlsSheet
-        static_xlsApp = CreateObject("Excel.Application")
-        static_xlsBook = static_xlsApp.Workbooks.Add()
-        static_xlsSheet = static_xlsBook.ActiveSheet
+        Dim xlsApp, xlsBook, xlsSheet
+        xlsApp = CreateObject("Excel.Application")
+        xlsBook = xlsApp.Workbooks.Add()
+        xlsSheet = xlsBook.ActiveSheet
 
         If Err.Number Then
             MsgBox("Error export", MsgBoxStyle.Critical, NamePrograma)
             ' The spreadsheet program started above is ended here too.
-            static_xlsApp.Quit()
+            xlsApp.Quit()
             Err.Clear()
-            static_xlsApp = Nothing
+            xlsApp = Nothing
             Exit Sub
         End If
 
         With Form.TranslatorTablica
             For c As Integer = 0 To 5
-                static_xlsSheet.Cells(1, c + 1).Value = .Columns(c).HeaderText
+                xlsSheet.Cells(1, c + 1).Value = .Columns(c).HeaderText
             Next
-            static_xlsSheet.Cells(1, 7).Value = .Columns(5).HeaderText
+            xlsSheet.Cells(1, 7).Value = .Columns(5).HeaderText
 
             Form.TranslatorProgress.Maximum = .Rows.Count
             Form.TranslatorProgress.Value = 0
@@ -39,19 +39,19 @@ Module ModulTranslatorExportExcel
             For u As Integer = 0 To .Rows.Count - 1
                 Form.TranslatorProgress.Value += 1
                 For c As Integer = 0 To 5
-                    static_xlsSheet.Cells(u + 2, c + 1).Value = .Item(c, u).Value
+                    xlsSheet.Cells(u + 2, c + 1).Value = .Item(c, u).Value
                 Next
-                static_xlsSheet.Cells(u + 2, 7).Value = .Item(5, u).Value
+                xlsSheet.Cells(u + 2, 7).Value = .Item(5, u).Value
             Next
             Form.TranslatorProgress.Visible = False
         End With
 
-        static_xlsBook.SaveAs(Result)
-        static_xlsBook.Close(SaveChanges:=False)
-        static_xlsApp.Quit()
+        xlsBook.SaveAs(PutFile)
+        xlsBook.Close(SaveChanges:=False)
+        xlsApp.Quit()
 
         MsgBox(Form.MSGExportExcelOK.Text, vbSystemModal Or vbInformation, NamePrograma)
-        static_xlsApp = Nothing
+        xlsApp = Nothing
         Form = Nothing
 
     End Sub

@@ -53,37 +53,37 @@ Module ModulTranslatorGetStart
         ' grid.
         If PrervatProverka() Then Exit Sub
 
-        ' Ïîëó÷àåì êîîðäèíàòû 1îé è 2îé ïðîãðåññèâíîé òî÷êè äëÿ îòáîðà òåêñòà ìåòîäîì øòàòíîé ïðåäâàðèòåëüíîé âûáîðêè
+        ' Получаем координаты 1ой и 2ой прогрессивной точки для отбора текста методом штатной предварительной выборки
 
         If Mode = 1 Then
-            Dim StaticPoint As String = vbCrLf & "Enter the start point: "
-            Dim RunPoint As String = vbCrLf & "Enter the end point: "
+            Dim ZaprosStart As String = vbCrLf & "Enter the start point: "
+            Dim ZaprosKonec As String = vbCrLf & "Enter the end point: "
 
-GoGetStaticPoint:
+GoGetStartPoint:
             Err.Clear()
-            pt1 = ThisDrawing.Utility.GetPoint(, StaticPoint)
+            pt1 = ThisDrawing.Utility.GetPoint(, ZaprosStart)
             ' This error code ends the command without collecting anything. Any other error
             ' repeats the same prompt.
             If Err.Number = -2147352567 Then
                 Err.Clear()
                 Exit Sub
             ElseIf Err.Number <> 0 Then
-                GoTo GoGetStaticPoint
+                GoTo GoGetStartPoint
             End If
             ' Repaint handlers that DoEvents runs clear Err, so it comes after the check.
             Application.DoEvents()
             Application.DoEvents()
 
-GoGetRunPoint:
+GoGetEndPoint:
             Err.Clear()
             ' GetCorner takes pt1 as its base, so the second point is picked relative to the
             ' first.
-            pt2 = ThisDrawing.Utility.GetCorner(pt1, RunPoint)
+            pt2 = ThisDrawing.Utility.GetCorner(pt1, ZaprosKonec)
             If Err.Number = -2147352567 Then
                 Err.Clear()
                 Exit Sub
             ElseIf Err.Number <> 0 Then
-                GoTo GoGetRunPoint
+                GoTo GoGetEndPoint
             End If
             Application.DoEvents()
             Application.DoEvents()
@@ -108,10 +108,10 @@ GoGetRunPoint:
 
 
 
-        Dim OnlyObject As String = ""
-        ' The layout filter is used only when the layouts option is chosen. Otherwise OnlyObject
+        Dim NameLayouts As String = ""
+        ' The layout filter is used only when the layouts option is chosen. Otherwise NameLayouts
         ' stays empty and no 410 filter is added.
-        If FormAuto.Option_OnlyLayouts.Checked Then OnlyObject = FormAuto.Text_NameLayouts.Text
+        If FormAuto.Option_OnlyLayouts.Checked Then NameLayouts = FormAuto.Text_NameLayouts.Text
 
         Dim SpisokSloev As String = ""
 
@@ -155,7 +155,7 @@ GoGetRunPoint:
         ReDim ListTranslatorTablica(10000)
         ItemObject = 0
         If FormAuto.Check_OdnoStrokText.Checked Then
-            Call SubGetDText(Mode, OnlyObject, SpisokSloev, pt1, pt2)
+            Call SubGetDText(Mode, NameLayouts, SpisokSloev, pt1, pt2)
             If ItemObject > 0 Then Call SubAddTablica()
         End If
 
@@ -163,7 +163,7 @@ GoGetRunPoint:
         ReDim ListTranslatorTablica(10000)
         ItemObject = 0
         If FormAuto.Check_MnogoStrokText.Checked Then
-            Call SubGetMText(Mode, OnlyObject, SpisokSloev, pt1, pt2)
+            Call SubGetMText(Mode, NameLayouts, SpisokSloev, pt1, pt2)
             If ItemObject > 0 Then Call SubAddTablica()
         End If
 
@@ -171,7 +171,7 @@ GoGetRunPoint:
         ReDim ListTranslatorTablica(10000)
         ItemObject = 0
         If FormAuto.Check_RazmeriText.Checked Then
-            Call SubGetDimText(Mode, OnlyObject, SpisokSloev, pt1, pt2)
+            Call SubGetDimText(Mode, NameLayouts, SpisokSloev, pt1, pt2)
             If ItemObject > 0 Then Call SubAddTablica()
         End If
 
@@ -179,7 +179,7 @@ GoGetRunPoint:
         ReDim ListTranslatorTablica(10000)
         ItemObject = 0
         If FormAuto.Check_VinoskiText.Checked Then
-            Call SubGetMLeader(Mode, OnlyObject, SpisokSloev, pt1, pt2)
+            Call SubGetMLeader(Mode, NameLayouts, SpisokSloev, pt1, pt2)
             If ItemObject > 0 Then Call SubAddTablica()
         End If
 
@@ -188,7 +188,7 @@ GoGetRunPoint:
         ReDim ListTranslatorTablica(10000)
         ItemObject = 0
         If FormAuto.Check_TabliciText.Checked Then
-            Call SubGetTableText(Mode, OnlyObject, SpisokSloev, pt1, pt2)
+            Call SubGetTableText(Mode, NameLayouts, SpisokSloev, pt1, pt2)
             If ItemObject > 0 Then Call SubAddTablica()
         End If
 
@@ -196,7 +196,7 @@ GoGetRunPoint:
         ReDim ListTranslatorTablica(10000)
         ItemObject = 0
         If FormAuto.Check_AtributiText.Checked Then
-            Call SubGetAttributText(Mode, OnlyObject, SpisokSloev, pt1, pt2)
+            Call SubGetAttributText(Mode, NameLayouts, SpisokSloev, pt1, pt2)
             If ItemObject > 0 Then Call SubAddTablica()
         End If
 
@@ -204,7 +204,7 @@ GoGetRunPoint:
         ReDim ListTranslatorTablica(10000)
         ItemObject = 0
         If FormAuto.Check_VnutriBlock.Checked Then
-            Call SubGetVBlockText(Mode, OnlyObject, SpisokSloev)
+            Call SubGetVBlockText(Mode, NameLayouts, SpisokSloev)
             If ItemObject > 0 Then Call SubAddTablica()
         End If
 
@@ -224,7 +224,7 @@ GoGetRunPoint:
         ' "SS1" is cleared before Add, because every collector reuses the same selection-set name
         ' and Add cannot create a name that already exists.
         Call SubDelSelectionSets("SS1")
-        Dim oSelectionSet20 = ThisDrawing.SelectionSets.add("SS1")
+        Dim oSelectionSet = ThisDrawing.SelectionSets.add("SS1")
 
         ' FilterType and FilterData grow together, so index i of one always pairs with index i of
         ' the other. Group 0 is the entity type, 410 the layout name and 8 the layer list.
@@ -248,31 +248,30 @@ GoGetRunPoint:
         End If
 
         If Mode = 1 Then
-            oSelectionSet20.Select(Mode, pt1, pt2, FilterType, FilterData)
+            oSelectionSet.Select(Mode, pt1, pt2, FilterType, FilterData)
         Else
-            oSelectionSet20.Select(Mode, , , FilterType, FilterData)
+            oSelectionSet.Select(Mode, , , FilterType, FilterData)
 
         End If
 
         ' On an empty selection the set is not deleted here; the next SubDelSelectionSets("SS1")
         ' call clears it.
-        If oSelectionSet20.Count - 1 = -1 Then Exit Sub
+        If oSelectionSet.Count - 1 = -1 Then Exit Sub
 
-        FormAuto.TranslatorProgress.Maximum = oSelectionSet20.Count
+        FormAuto.TranslatorProgress.Maximum = oSelectionSet.Count
         FormAuto.TranslatorProgress.Value = 0
         FormAuto.TranslatorProgress.Visible = True
 
-        For Each oText In oSelectionSet20
+        For Each oText In oSelectionSet
 
             FormAuto.TranslatorProgress.Value += 1
 
             Dim objText As Object = oText
 
-            Dim ObjectName As String = objText.TextString
-            If ObjectName <> "" Then
+            Dim ObjectTextString As String = objText.TextString
+            If ObjectTextString <> "" Then
                 Dim ObjectObject As String = "AcDbText"
                 Dim ObjectHandle As String = objText.Handle
-                Dim ObjectTextString As String = ObjectName
 
 
                 ListTranslatorTablica(ItemObject).Count = ItemObject
@@ -288,8 +287,8 @@ GoGetRunPoint:
 
         FormAuto.TranslatorProgress.Visible = False
 
-        oSelectionSet20.Delete()
-        oSelectionSet20 = Nothing
+        oSelectionSet.Delete()
+        oSelectionSet = Nothing
 
         FormAuto = Nothing
 
@@ -303,7 +302,7 @@ GoGetRunPoint:
         Application.DoEvents()
 
         Call SubDelSelectionSets("SS1")
-        Dim oSelectionSet20 = ThisDrawing.SelectionSets.add("SS1")
+        Dim oSelectionSet = ThisDrawing.SelectionSets.add("SS1")
 
         Dim FilterType(0) As Short
         Dim FilterData(0) As Object
@@ -325,28 +324,27 @@ GoGetRunPoint:
         End If
 
         If Mode = 1 Then
-            oSelectionSet20.Select(Mode, pt1, pt2, FilterType, FilterData)
+            oSelectionSet.Select(Mode, pt1, pt2, FilterType, FilterData)
         Else
-            oSelectionSet20.Select(Mode, , , FilterType, FilterData)
+            oSelectionSet.Select(Mode, , , FilterType, FilterData)
         End If
 
-        If oSelectionSet20.Count - 1 = -1 Then Exit Sub
+        If oSelectionSet.Count - 1 = -1 Then Exit Sub
 
-        FormAuto.TranslatorProgress.Maximum = oSelectionSet20.Count
+        FormAuto.TranslatorProgress.Maximum = oSelectionSet.Count
         FormAuto.TranslatorProgress.Value = 0
         FormAuto.TranslatorProgress.Visible = True
 
-        For Each oText In oSelectionSet20
+        For Each oText In oSelectionSet
 
             FormAuto.TranslatorProgress.Value += 1
 
             Dim objText As Object = oText
 
-            Dim ObjectName As String = objText.TextString
-            If ObjectName <> "" Then
+            Dim ObjectTextString As String = objText.TextString
+            If ObjectTextString <> "" Then
                 Dim ObjectObject As String = "AcDbMText"
                 Dim ObjectHandle As String = objText.Handle
-                Dim ObjectTextString As String = ObjectName
 
                 ListTranslatorTablica(ItemObject).Count = ItemObject
                 ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
@@ -361,8 +359,8 @@ GoGetRunPoint:
 
         FormAuto.TranslatorProgress.Visible = False
 
-        oSelectionSet20.Delete()
-        oSelectionSet20 = Nothing
+        oSelectionSet.Delete()
+        oSelectionSet = Nothing
 
         FormAuto = Nothing
 
@@ -377,7 +375,7 @@ GoGetRunPoint:
 
 
         Call SubDelSelectionSets("SS1")
-        Dim oSelectionSet20 = ThisDrawing.SelectionSets.add("SS1")
+        Dim oSelectionSet = ThisDrawing.SelectionSets.add("SS1")
 
         Dim FilterType(0) As Short
         Dim FilterData(0) As Object
@@ -399,18 +397,18 @@ GoGetRunPoint:
         End If
 
         If Mode = 1 Then
-            oSelectionSet20.Select(Mode, pt1, pt2, FilterType, FilterData)
+            oSelectionSet.Select(Mode, pt1, pt2, FilterType, FilterData)
         Else
-            oSelectionSet20.Select(Mode, , , FilterType, FilterData)
+            oSelectionSet.Select(Mode, , , FilterType, FilterData)
         End If
 
-        If oSelectionSet20.Count - 1 = -1 Then Exit Sub
+        If oSelectionSet.Count - 1 = -1 Then Exit Sub
 
-        FormAuto.TranslatorProgress.Maximum = oSelectionSet20.Count
+        FormAuto.TranslatorProgress.Maximum = oSelectionSet.Count
         FormAuto.TranslatorProgress.Value = 0
         FormAuto.TranslatorProgress.Visible = True
 
-        For Each oText In oSelectionSet20
+        For Each oText In oSelectionSet
 
             FormAuto.TranslatorProgress.Value += 1
 
@@ -418,11 +416,10 @@ GoGetRunPoint:
 
             ' Only dimensions with override text are collected. A dimension that shows its
             ' measured value has an empty TextOverride and is skipped.
-            Dim ObjectName As String = objText.TextOverride
-            If ObjectName <> "" Then
+            Dim ObjectTextString As String = objText.TextOverride
+            If ObjectTextString <> "" Then
                 Dim ObjectObject As String = "AcDbDimension"
                 Dim ObjectHandle As String = objText.Handle
-                Dim ObjectTextString As String = ObjectName
 
                 ListTranslatorTablica(ItemObject).Count = ItemObject
                 ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
@@ -437,8 +434,8 @@ GoGetRunPoint:
 
         FormAuto.TranslatorProgress.Visible = False
 
-        oSelectionSet20.Delete()
-        oSelectionSet20 = Nothing
+        oSelectionSet.Delete()
+        oSelectionSet = Nothing
 
         FormAuto = Nothing
 
@@ -452,7 +449,7 @@ GoGetRunPoint:
 
 
         Call SubDelSelectionSets("SS1")
-        Dim oSelectionSet20 = ThisDrawing.SelectionSets.add("SS1")
+        Dim oSelectionSet = ThisDrawing.SelectionSets.add("SS1")
 
         Dim FilterType(0) As Short
         Dim FilterData(0) As Object
@@ -474,28 +471,27 @@ GoGetRunPoint:
         End If
 
         If Mode = 1 Then
-            oSelectionSet20.Select(Mode, pt1, pt2, FilterType, FilterData)
+            oSelectionSet.Select(Mode, pt1, pt2, FilterType, FilterData)
         Else
-            oSelectionSet20.Select(Mode, , , FilterType, FilterData)
+            oSelectionSet.Select(Mode, , , FilterType, FilterData)
         End If
 
-        If oSelectionSet20.Count - 1 = -1 Then Exit Sub
+        If oSelectionSet.Count - 1 = -1 Then Exit Sub
 
-        FormAuto.TranslatorProgress.Maximum = oSelectionSet20.Count
+        FormAuto.TranslatorProgress.Maximum = oSelectionSet.Count
         FormAuto.TranslatorProgress.Value = 0
         FormAuto.TranslatorProgress.Visible = True
 
-        For Each oText In oSelectionSet20
+        For Each oText In oSelectionSet
 
             FormAuto.TranslatorProgress.Value += 1
 
             Dim objText As Object = oText
 
-            Dim ObjectName As String = objText.TextString
-            If ObjectName <> "" Then
+            Dim ObjectTextString As String = objText.TextString
+            If ObjectTextString <> "" Then
                 Dim ObjectObject As String = "AcDbMLeader"
                 Dim ObjectHandle As String = objText.Handle
-                Dim ObjectTextString As String = ObjectName
 
                 ListTranslatorTablica(ItemObject).Count = ItemObject
                 ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
@@ -510,8 +506,8 @@ GoGetRunPoint:
 
         FormAuto.TranslatorProgress.Visible = False
 
-        oSelectionSet20.Delete()
-        oSelectionSet20 = Nothing
+        oSelectionSet.Delete()
+        oSelectionSet = Nothing
 
         FormAuto = Nothing
 
@@ -526,7 +522,7 @@ GoGetRunPoint:
 
 
         Call SubDelSelectionSets("SS1")
-        Dim oSelectionSet20 = ThisDrawing.SelectionSets.add("SS1")
+        Dim oSelectionSet = ThisDrawing.SelectionSets.add("SS1")
 
         Dim FilterType(0) As Short
         Dim FilterData(0) As Object
@@ -548,16 +544,16 @@ GoGetRunPoint:
         End If
 
         If Mode = 1 Then
-            oSelectionSet20.Select(Mode, pt1, pt2, FilterType, FilterData)
+            oSelectionSet.Select(Mode, pt1, pt2, FilterType, FilterData)
         Else
-            oSelectionSet20.Select(Mode, , , FilterType, FilterData)
+            oSelectionSet.Select(Mode, , , FilterType, FilterData)
         End If
 
-        If oSelectionSet20.Count - 1 = -1 Then Exit Sub
+        If oSelectionSet.Count - 1 = -1 Then Exit Sub
 
         If AppCADMarka = "nanoCAD" Then ThisDrawing.Application.WindowState = 2
 
-        For Each oText In oSelectionSet20
+        For Each oText In oSelectionSet
 
             Dim objText As Object = oText
 
@@ -565,31 +561,30 @@ GoGetRunPoint:
                 objText.RegenerateTableSuppressed = True
             End If
 
-            Dim tableRow As Integer = objText.Rows
+            Dim tableRowCount As Integer = objText.Rows
 
-            Dim tableColumn As Integer = objText.Columns
-            Dim ObjectHandleOK As String = objText.Handle
+            Dim tableColumnCount As Integer = objText.Columns
+            Dim TableHandle As String = objText.Handle
 
             ' The progress bar restarts for each table and counts its rows.
-            FormAuto.TranslatorProgress.Maximum = tableRow
+            FormAuto.TranslatorProgress.Maximum = tableRowCount
             FormAuto.TranslatorProgress.Value = 0
             FormAuto.TranslatorProgress.Visible = True
 
-            For y As Integer = 0 To tableRow - 1
+            For y As Integer = 0 To tableRowCount - 1
 
                 FormAuto.TranslatorProgress.Value += 1
 
-                For x As Integer = 0 To tableColumn - 1
+                For x As Integer = 0 To tableColumnCount - 1
 
-                    Dim NAMEFor As String = objText.GetText(y, x)
-                    If NAMEFor <> "" Then
+                    Dim ObjectTextString As String = objText.GetText(y, x)
+                    If ObjectTextString <> "" Then
 
                         Dim ObjectObject As String = "AcDbTable"
                         ' A table cell is stored as one key, the table handle plus row and column
                         ' joined with ";:;". For example "2A3;:;1;:;0" is row 1, column 0.
                         ' Whatever reads this key back must split on the same separator.
-                        Dim ObjectHandle As String = ObjectHandleOK & ";:;" & CStr(y) & ";:;" & CStr(x)
-                        Dim ObjectTextString As String = NAMEFor
+                        Dim ObjectHandle As String = TableHandle & ";:;" & CStr(y) & ";:;" & CStr(x)
 
                         ListTranslatorTablica(ItemObject).Count = ItemObject
                         ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
@@ -613,8 +608,8 @@ GoGetRunPoint:
 
         FormAuto.TranslatorProgress.Visible = False
 
-        oSelectionSet20.Delete()
-        oSelectionSet20 = Nothing
+        oSelectionSet.Delete()
+        oSelectionSet = Nothing
         If AppCADMarka = "nanoCAD" Then ThisDrawing.Application.WindowState = 3
 
         FormAuto = Nothing
@@ -630,7 +625,7 @@ GoGetRunPoint:
 
 
         Call SubDelSelectionSets("SS1")
-        Dim oSelectionSet20 = ThisDrawing.SelectionSets.add("SS1")
+        Dim oSelectionSet = ThisDrawing.SelectionSets.add("SS1")
 
         ' The filter is DXF group 0 = "INSERT" plus group 66 = 1, so only block references flagged
         ' as having attributes are selected.
@@ -656,30 +651,30 @@ GoGetRunPoint:
         End If
 
         If Mode = 1 Then
-            oSelectionSet20.Select(Mode, pt1, pt2, FilterType, FilterData)
+            oSelectionSet.Select(Mode, pt1, pt2, FilterType, FilterData)
         Else
-            oSelectionSet20.Select(Mode, , , FilterType, FilterData)
+            oSelectionSet.Select(Mode, , , FilterType, FilterData)
         End If
 
-        If oSelectionSet20.Count - 1 = -1 Then Exit Sub
+        If oSelectionSet.Count - 1 = -1 Then Exit Sub
 
-        FormAuto.TranslatorProgress.Maximum = oSelectionSet20.Count
+        FormAuto.TranslatorProgress.Maximum = oSelectionSet.Count
         FormAuto.TranslatorProgress.Value = 0
         FormAuto.TranslatorProgress.Visible = True
 
-        For Each oText In oSelectionSet20
+        For Each oText In oSelectionSet
 
             If PrervatProverka() Then Exit Sub
             Dim objText As Object = oText
 
             ' EffectiveName is used so that a dynamic block reference is listed under its defining
             ' block's name rather than an anonymous one.
-            Dim NamesBlocks As String = objText.EffectiveName
+            Dim NameBlock As String = objText.EffectiveName
 
             FormAuto.TranslatorProgress.Value += 1
 
             If FormAuto.Check_NameBlock.Checked Then
-                If Not ProverkaBlockVSpiske(FormAuto.Text_NameBlock.Text, NamesBlocks) Then Continue For
+                If Not ProverkaBlockVSpiske(FormAuto.Text_NameBlock.Text, NameBlock) Then Continue For
             End If
 
             ' Empty attribute values are recorded here as well, unlike the other collectors and
@@ -689,19 +684,18 @@ GoGetRunPoint:
             If UBound(attribValues, 1) > -1 Then
                 For i As Integer = 0 To UBound(attribValues, 1)
 
-                    Dim NAMEFor As String = attribValues(i).TextString
-                    Dim NAMEForTeg As String = attribValues(i).TagString
+                    Dim ObjectTextString As String = attribValues(i).TextString
+                    Dim ObjectTag As String = attribValues(i).TagString
 
                     Dim ObjectObject As String = "AcDbAttribut"
                     Dim ObjectHandle As String = attribValues(i).Handle
-                    Dim ObjectTextString As String = NAMEFor
 
 
                     ListTranslatorTablica(ItemObject).Count = ItemObject
                     ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
                     ListTranslatorTablica(ItemObject).PoiskHandle = ObjectHandle
-                    ListTranslatorTablica(ItemObject).PoiskBlock = NamesBlocks
-                    ListTranslatorTablica(ItemObject).PoiskTag = NAMEForTeg
+                    ListTranslatorTablica(ItemObject).PoiskBlock = NameBlock
+                    ListTranslatorTablica(ItemObject).PoiskTag = ObjectTag
                     ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                     ItemObject += 1
                     SubRasshiritSpisok()
@@ -714,18 +708,17 @@ GoGetRunPoint:
             If UBound(attribValuesConstant, 1) > -1 Then
                 For i As Integer = 0 To UBound(attribValuesConstant, 1)
 
-                    Dim NAMEFor As String = attribValuesConstant(i).TextString
-                    Dim NAMEForTeg As String = attribValuesConstant(i).TagString
+                    Dim ObjectTextString As String = attribValuesConstant(i).TextString
+                    Dim ObjectTag As String = attribValuesConstant(i).TagString
 
                     Dim ObjectObject As String = "AcDbAttribut"
                     Dim ObjectHandle As String = attribValuesConstant(i).Handle
-                    Dim ObjectTextString As String = NAMEFor
 
                     ListTranslatorTablica(ItemObject).Count = ItemObject
                     ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
                     ListTranslatorTablica(ItemObject).PoiskHandle = ObjectHandle
-                    ListTranslatorTablica(ItemObject).PoiskBlock = NamesBlocks
-                    ListTranslatorTablica(ItemObject).PoiskTag = NAMEForTeg
+                    ListTranslatorTablica(ItemObject).PoiskBlock = NameBlock
+                    ListTranslatorTablica(ItemObject).PoiskTag = ObjectTag
                     ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                     ItemObject += 1
                     SubRasshiritSpisok()
@@ -737,8 +730,8 @@ GoGetRunPoint:
 
         FormAuto.TranslatorProgress.Visible = False
 
-        oSelectionSet20.Delete()
-        oSelectionSet20 = Nothing
+        oSelectionSet.Delete()
+        oSelectionSet = Nothing
 
         FormAuto = Nothing
 
@@ -754,9 +747,9 @@ GoGetRunPoint:
         AddProgressText("Get in Block TEXT...")
         Application.DoEvents()
 
-        For Each objBlokVnutri In ThisDrawing.Blocks
+        For Each objBlockVnutri In ThisDrawing.Blocks
 
-            Dim NameBlock As String = objBlokVnutri.name
+            Dim NameBlock As String = objBlockVnutri.name
 
             ' Names starting with "*" are skipped. These are the model and paper space blocks and
             ' anonymous blocks, whose contents are not treated as block text.
@@ -767,7 +760,7 @@ GoGetRunPoint:
                 If Not ProverkaBlockVSpiske(FormAuto.Text_NameBlock.Text, NameBlock) Then Continue For
             End If
 
-            Call SubGetVnutriBloka(objBlokVnutri, NameBlock)
+            Call SubGetVnutriBloka(objBlockVnutri, NameBlock)
         Next
 
         FormAuto = Nothing
@@ -797,12 +790,11 @@ GoGetRunPoint:
             If objVnutriName = "AcDbText" Then
                 If FormAuto.Check_OdnoStrokText.Checked Then
                     AddProgressText("Get in Block - DTEXT...")
-                    Dim ObjectName As String = objVnutri.TextString
-                    If ObjectName <> "" Then
+                    Dim ObjectTextString As String = objVnutri.TextString
+                    If ObjectTextString <> "" Then
 
                         Dim ObjectObject As String = objVnutriName
                         Dim ObjectHandle As String = objVnutri.Handle
-                        Dim ObjectTextString As String = ObjectName
 
                         ListTranslatorTablica(ItemObject).Count = ItemObject
                         ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
@@ -819,12 +811,11 @@ GoGetRunPoint:
             If objVnutriName = "AcDbMText" Then
                 If FormAuto.Check_MnogoStrokText.Checked Then
                     AddProgressText("Get in Block - MTEXT...")
-                    Dim ObjectName As String = objVnutri.TextString
-                    If ObjectName <> "" Then
+                    Dim ObjectTextString As String = objVnutri.TextString
+                    If ObjectTextString <> "" Then
 
                         Dim ObjectObject As String = objVnutriName
                         Dim ObjectHandle As String = objVnutri.Handle
-                        Dim ObjectTextString As String = ObjectName
 
                         ListTranslatorTablica(ItemObject).Count = ItemObject
                         ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
@@ -844,13 +835,12 @@ GoGetRunPoint:
             If objVnutriName = "AcDbRotatedDimension" Or objVnutriName = "AcDbAlignedDimension" Or objVnutriName = "AcDbDiametricDimension" Or objVnutriName = "AcDb2LineAngularDimension" Or objVnutriName = "AcDbRadialDimension" Then
 
                 If FormAuto.Check_RazmeriText.Checked Then
-                    Dim ObjectName As String = objVnutri.TextOverride
+                    Dim ObjectTextString As String = objVnutri.TextOverride
                     AddProgressText("Get in Block - DIMENSION TEXT...")
-                    If ObjectName <> "" Then
+                    If ObjectTextString <> "" Then
 
                         Dim ObjectObject As String = "AcDbDimension"
                         Dim ObjectHandle As String = objVnutri.Handle
-                        Dim ObjectTextString As String = ObjectName
 
                         ListTranslatorTablica(ItemObject).Count = ItemObject
                         ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
@@ -871,12 +861,11 @@ GoGetRunPoint:
                 If FormAuto.Check_VinoskiText.Checked Then
 
                     AddProgressText("Get in Block - MLeader...")
-                    Dim ObjectName As String = objVnutri.TextString
-                    If ObjectName <> "" Then
+                    Dim ObjectTextString As String = objVnutri.TextString
+                    If ObjectTextString <> "" Then
 
                         Dim ObjectObject As String = objVnutriName
                         Dim ObjectHandle As String = objVnutri.Handle
-                        Dim ObjectTextString As String = ObjectName
 
                         ListTranslatorTablica(ItemObject).Count = ItemObject
                         ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
@@ -900,20 +889,19 @@ GoGetRunPoint:
                         objVnutri.RegenerateTableSuppressed = True
                     End If
 
-                    Dim tableRow As Integer = objVnutri.Rows
+                    Dim tableRowCount As Integer = objVnutri.Rows
 
-                    Dim tableColumn As Integer = objVnutri.Columns
-                    Dim ObjectHandleOK As String = objVnutri.Handle
+                    Dim tableColumnCount As Integer = objVnutri.Columns
+                    Dim TableHandle As String = objVnutri.Handle
 
-                    For y As Integer = 0 To tableRow - 1
-                        For x As Integer = 0 To tableColumn - 1
+                    For y As Integer = 0 To tableRowCount - 1
+                        For x As Integer = 0 To tableColumnCount - 1
 
-                            Dim ObjectName As String = objVnutri.GetText(y, x)
-                            If ObjectName <> "" Then
+                            Dim ObjectTextString As String = objVnutri.GetText(y, x)
+                            If ObjectTextString <> "" Then
 
                                 Dim ObjectObject As String = "AcDbTable"
-                                Dim ObjectHandle As String = ObjectHandleOK & ";:;" & CStr(y) & ";:;" & CStr(x)
-                                Dim ObjectTextString As String = ObjectName
+                                Dim ObjectHandle As String = TableHandle & ";:;" & CStr(y) & ";:;" & CStr(x)
 
                                 ListTranslatorTablica(ItemObject).Count = ItemObject
                                 ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
@@ -938,8 +926,8 @@ GoGetRunPoint:
 
                 If FormAuto.Check_AtributiText.Checked Then
                     ' GetAttributes is called only when HasAttributes is True.
-                    Dim AttRefObject = objVnutri.HasAttributes
-                    If AttRefObject = True Then
+                    Dim EstAtributy = objVnutri.HasAttributes
+                    If EstAtributy = True Then
 
                         AddProgressText("Get in Block - Attributes Text...")
 
@@ -948,20 +936,19 @@ GoGetRunPoint:
                         If UBound(attribValues, 1) > -1 Then
                             For i As Integer = 0 To UBound(attribValues, 1)
 
-                                Dim NAMEFor As String = attribValues(i).TextString
-                                Dim NAMEForTeg As String = attribValues(i).TagString
+                                Dim ObjectTextString As String = attribValues(i).TextString
+                                Dim ObjectTag As String = attribValues(i).TagString
 
-                                If NAMEFor <> "" Then
+                                If ObjectTextString <> "" Then
 
                                     Dim ObjectObject As String = "AcDbAttribut"
                                     Dim ObjectHandle As String = attribValues(i).Handle
-                                    Dim ObjectTextString As String = NAMEFor
 
                                     ListTranslatorTablica(ItemObject).Count = ItemObject
                                     ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
                                     ListTranslatorTablica(ItemObject).PoiskHandle = ObjectHandle
                                     ListTranslatorTablica(ItemObject).PoiskBlock = NameBlock
-                                    ListTranslatorTablica(ItemObject).PoiskTag = NAMEForTeg
+                                    ListTranslatorTablica(ItemObject).PoiskTag = ObjectTag
                                     ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                                     ItemObject += 1
                                     SubRasshiritSpisok()
@@ -975,20 +962,19 @@ GoGetRunPoint:
                         If UBound(attribValuesConstant, 1) > -1 Then
                             For i As Integer = 0 To UBound(attribValuesConstant, 1)
 
-                                Dim NAMEFor As String = attribValuesConstant(i).TextString
-                                Dim NAMEForTeg As String = attribValuesConstant(i).TagString
+                                Dim ObjectTextString As String = attribValuesConstant(i).TextString
+                                Dim ObjectTag As String = attribValuesConstant(i).TagString
 
-                                If NAMEFor <> "" Then
+                                If ObjectTextString <> "" Then
 
                                     Dim ObjectObject As String = "AcDbAttribut"
                                     Dim ObjectHandle As String = attribValuesConstant(i).Handle
-                                    Dim ObjectTextString As String = NAMEFor
 
                                     ListTranslatorTablica(ItemObject).Count = ItemObject
                                     ListTranslatorTablica(ItemObject).PoiskObject = ObjectObject
                                     ListTranslatorTablica(ItemObject).PoiskHandle = ObjectHandle
                                     ListTranslatorTablica(ItemObject).PoiskBlock = NameBlock
-                                    ListTranslatorTablica(ItemObject).PoiskTag = NAMEForTeg
+                                    ListTranslatorTablica(ItemObject).PoiskTag = ObjectTag
                                     ListTranslatorTablica(ItemObject).PoiskTEXT = ObjectTextString
                                     ItemObject += 1
                                     SubRasshiritSpisok()

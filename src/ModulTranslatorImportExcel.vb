@@ -1,13 +1,13 @@
 Module ModulTranslatorImportExcel
 
     Sub SubTranslatorImportExcel()
-        ' Any later failure is skipped silently; only the workbook open at 25 is checked and
-        ' reported.
+        ' Any later failure is skipped silently; only the workbook open below is checked
+        ' and reported.
         On Error Resume Next
 
-        Dim Result As String = FunctionDialogOpenFailExcel()
+        Dim PutFile As String = FunctionDialogOpenFailExcel()
         ' An empty result means the dialog was cancelled, and the grid is left untouched.
-        If Result = "" Then Exit Sub
+        If PutFile = "" Then Exit Sub
 
         Dim Form As FOknoAutoRep = FOknoAutoRep
 
@@ -17,18 +17,18 @@ Module ModulTranslatorImportExcel
         ' The import replaces the grid's rows rather than appending to them.
         Form.TranslatorTablica.Rows.Clear()
 
-        Dim static_xlsApp, static_xlsSheets
+        Dim xlsApp, xlsBook
         ' Late-bound COM automation, so Excel must be installed.
-        static_xlsApp = CreateObject("Excel.Application")
-        static_xlsSheets = static_xlsApp.Workbooks.Open(Result)
+        xlsApp = CreateObject("Excel.Application")
+        xlsBook = xlsApp.Workbooks.Open(PutFile)
 
         If Err.Number Then
             MsgBox("Error export", MsgBoxStyle.Critical, NamePrograma)
             ' The spreadsheet program started above is ended here too.
-            static_xlsApp.Quit()
+            xlsApp.Quit()
             Err.Clear()
             On Error GoTo 0
-            static_xlsApp = Nothing
+            xlsApp = Nothing
             Exit Sub
         End If
 
@@ -36,7 +36,7 @@ Module ModulTranslatorImportExcel
         ' Row 1 is a header. This finds the first empty cell in column 2, e.g. data in rows 2 to 6
         ' gives i = 7 and five grid rows.
         ' Counted on the first sheet, the one the rows are read from.
-        Do While static_xlsApp.Sheets(1).Cells(i, 2).Value IsNot Nothing
+        Do While xlsApp.Sheets(1).Cells(i, 2).Value IsNot Nothing
             i += 1
         Loop
 
@@ -52,17 +52,17 @@ Module ModulTranslatorImportExcel
 
             Form.TranslatorTablica.Rows.Add()
             'значение 1 кола
-            Form.TranslatorTablica.Item(0, u).Value = static_xlsApp.Sheets(1).Cells(j, 1).Value
+            Form.TranslatorTablica.Item(0, u).Value = xlsApp.Sheets(1).Cells(j, 1).Value
             'значение 2 кола
-            Form.TranslatorTablica.Item(1, u).Value = static_xlsApp.Sheets(1).Cells(j, 2).Value
+            Form.TranslatorTablica.Item(1, u).Value = xlsApp.Sheets(1).Cells(j, 2).Value
             'значение 3 кола
-            Form.TranslatorTablica.Item(2, u).Value = static_xlsApp.Sheets(1).Cells(j, 3).Value
+            Form.TranslatorTablica.Item(2, u).Value = xlsApp.Sheets(1).Cells(j, 3).Value
             'значение 4 кола
-            Form.TranslatorTablica.Item(3, u).Value = static_xlsApp.Sheets(1).Cells(j, 4).Value
+            Form.TranslatorTablica.Item(3, u).Value = xlsApp.Sheets(1).Cells(j, 4).Value
             'значение 5 кола
-            Form.TranslatorTablica.Item(4, u).Value = static_xlsApp.Sheets(1).Cells(j, 5).Value
+            Form.TranslatorTablica.Item(4, u).Value = xlsApp.Sheets(1).Cells(j, 5).Value
             'значение 7 кола
-            Form.TranslatorTablica.Item(5, u).Value = static_xlsApp.Sheets(1).Cells(j, 7).Value
+            Form.TranslatorTablica.Item(5, u).Value = xlsApp.Sheets(1).Cells(j, 7).Value
 
             j += 1
 
@@ -71,11 +71,11 @@ Module ModulTranslatorImportExcel
         Form.TranslatorProgress.Visible = False
 
         ' Closing without saving and quitting ends the Excel instance started above.
-        static_xlsSheets.Close(SaveChanges:=False)
-        static_xlsApp.Quit()
+        xlsBook.Close(SaveChanges:=False)
+        xlsApp.Quit()
 
         MsgBox(Form.MSGImportExcelOK.Text, vbSystemModal Or vbInformation, NamePrograma)
-        static_xlsApp = Nothing
+        xlsApp = Nothing
 
         Err.Clear()
 

@@ -112,20 +112,20 @@ Module ModulTranslatorSetStart
         'AcDbTable
         If PoiskObject = "AcDbTable" Then
 
-            Dim ListParam As Object, Handl As String, Row, Col As Integer
+            Dim ListParam As Object, TableHandle As String, Row, Col As Integer
 
             ' The key is "handle;:;row;:;col", e.g. "A1;:;3;:;1" means cell row 3, column 1 of
             ' table A1.
             ListParam = Split(PoiskHandle, ";:;")
 
-            'List(0) - Handl
+            'List(0) - TableHandle
             'List(1) - Row
             'List(2) - Col
-            Handl = ListParam(0)
+            TableHandle = ListParam(0)
             Row = ListParam(1)
             Col = ListParam(2)
 
-            Obj = ThisDrawing.HandleToObject(Handl)
+            Obj = ThisDrawing.HandleToObject(TableHandle)
             Obj.SetText(Row, Col, PoiskTEXT)
             If Err.Number = 0 Then TrCountTableText += 1
         End If
