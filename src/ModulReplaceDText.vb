@@ -5,7 +5,6 @@ Module ModulReplaceDText
     ''' </summary>
     Public Sub SubReplaceDText(ByVal Mode As Integer, ByVal VkladkaPoisk As String, ByVal SpisokSloev As String)
         On Error Resume Next
-        Dim n As FOknoAutoRep = FOknoAutoRep
         AddProgressText("Replace in DTEXT...")
         Application.DoEvents()
         ' Adding a selection set whose name already exists fails, so any old SS1 is removed first.
@@ -52,6 +51,5 @@ Module ModulReplaceDText
         Next
         SourceSelSetObj.Delete()
         SourceSelSetObj = Nothing
-        n = Nothing
     End Sub
 End Module

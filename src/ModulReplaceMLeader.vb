@@ -2,7 +2,6 @@ Module ModulReplaceMLeader
     Public Sub SubReplaceMLeader(ByVal Mode As Integer, ByVal VkladkaPoisk As String, ByVal SpisokSloev As String)
         ' Any error moves on to the next statement, so one failing entity does not stop the loop.
         On Error Resume Next
-        Dim oForm As FOknoAutoRep = FOknoAutoRep
         AddProgressText("Replace in MLeader...")
         Application.DoEvents()
         ' Add fails if a set named SS1 already exists, so it is removed first.
@@ -45,6 +44,5 @@ Module ModulReplaceMLeader
         Next
         objSelectionSet.Delete()
         objSelectionSet = Nothing
-        oForm = Nothing
     End Sub
 End Module

@@ -3,9 +3,6 @@ Module ModulReplaceMText
     Public Sub SubReplaceMText(Mode As Integer, VkladkaPoisk As String, SpisokSloev As String)
         On Error Resume Next
 
-        Dim FormOkno As FOknoAutoRep
-        FormOkno = FOknoAutoRep
-
         FOknoAutoRepModul.AddProgressText("Replace in MTEXT...")
         Application.DoEvents()
 
@@ -57,7 +54,6 @@ Module ModulReplaceMText
 
         SS1.Delete()
         SS1 = Nothing
-        FormOkno = Nothing
     End Sub
 
 End Module

@@ -1,7 +1,6 @@
 Module ModulReplaceTableText
 	Public Sub SubReplaceTableText(ByVal Mode As Integer, ByVal VkladkaPoisk As String, ByVal SpisokSloev As String)
 		On Error Resume Next
-		Dim Forma As FOknoAutoRep = FOknoAutoRep
 		AddProgressText("Replace in Table TEXT...")
 		Application.DoEvents()
 		'Delete Set Exact
@@ -49,6 +48,5 @@ Module ModulReplaceTableText
 		SSSearchE.Delete()
 		SSSearchE = Nothing
 		If AppCADMarka = "nanoCAD" Then ThisDrawing.Application.WindowState = 3
-		Forma = Nothing
 	End Sub
 End Module

@@ -70,9 +70,6 @@ Module ModulTranslatorSetStart
     Private Sub SubVpisat(ByVal PoiskObject As String, ByVal PoiskHandle As String, ByVal PoiskTEXT As String)
         On Error Resume Next
 
-        Dim Form As FOknoAutoRep = FOknoAutoRep
-
-
         If PrervatProverka() Then Exit Sub
 
         Dim Obj
@@ -135,8 +132,6 @@ Module ModulTranslatorSetStart
             Obj.TextString = PoiskTEXT
             If Err.Number = 0 Then TrCountAttributText += 1
         End If
-
-        Form = Nothing
 
     End Sub
 

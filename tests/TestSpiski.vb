@@ -138,21 +138,21 @@ Public Class TestSpiski
     <Fact>
     Public Sub NastroikiNovostiIazykIPapkaZhurnala()
         Dim o = Okno
-        Dim n = Global.AutoReplaceCAD.My.MyProject.Forms.FOknoNastrProgramm
+        Dim Nastroiki = Global.AutoReplaceCAD.My.MyProject.Forms.FOknoNastrProgramm
         o.MnuOption.PerformClick()
-        n.Check_IgnorDublicatNameFile.Checked = False
-        n.Check_CreateReservFile.Checked = False
-        n.Button_PoUmolsaniu.PerformClick()
-        Assert.True(n.Check_CreateReservFile.Checked)
+        Nastroiki.Check_IgnorDublicatNameFile.Checked = False
+        Nastroiki.Check_CreateReservFile.Checked = False
+        Nastroiki.Button_PoUmolsaniu.PerformClick()
+        Assert.True(Nastroiki.Check_CreateReservFile.Checked)
         Using New Otvetchik("OK")
-            n.Button_Save.PerformClick()
+            Nastroiki.Button_Save.PerformClick()
         End Using
         Assert.Equal("1", UniGetINI(PutPapkaSaveOpenINI & "\FormNastroika.ini", "FormNastroika", "CheckIgnorDublicatNameFile", ""))
         Using Otvet As New Otvetchik("OK")
-            n.Button_ShowNews.PerformClick()
+            Nastroiki.Button_ShowNews.PerformClick()
             Assert.Contains("news server", Otvet.Vse)
         End Using
-        n.Close()
+        Nastroiki.Close()
         Assert.True(o.Enabled)
 
         Using Otvet As New Otvetchik("No")
